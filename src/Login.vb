@@ -8,8 +8,8 @@ Public Class Login
     Dim dtset As New DataSet
     Dim i As Integer
 
-    Public PDAConeccion As String = "Data Source =""" & DLLPath(True).Replace("file:\", "") & "elladex_pda.sdf"";" & " Password =""YOUR_DB_PASSWORD""; Max Database Size=256;"
-    Public PDAruta As String = DLLPath(True).Replace("file:\", "")
+    Public PDAConeccion As String = "Data Source =""" & DLLPath(True).Replace("file:", "") & "elladex_pda.sdf"";" & " Password =""YOUR_DB_PASSWORD""; Max Database Size=256;"
+    Public PDAruta As String = DLLPath(True).Replace("file:", "")
 
     Public Function DLLPath(Optional backSlash As Boolean = False) As String
         Dim pp As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase.ToString)

@@ -10,6 +10,10 @@ Public Class Predios
     ''' </summary>
     Private resolucion As SizeF
 
+    Private Sub Predios_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        resolucion = New SizeF(CurrentAutoScaleDimensions.Width / 96, CurrentAutoScaleDimensions.Height / 96)
+    End Sub
+
     Private Sub TextBoxDni_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
     End Sub

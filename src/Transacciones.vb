@@ -23,7 +23,7 @@ Public Class Transacciones
     Dim View1 As DataView
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        url = "http://203.0.113.10/pda/"
+        url = System.Configuration.ConfigurationManager.AppSettings("ServidorPDA")
 
         Dim PDAConeccion As String = Login.PDAConeccion
         connection.ConnectionString = PDAConeccion
@@ -236,7 +236,7 @@ Public Class Transacciones
 
         MessageBox.Show("La descarga de datos puede tardar varios minutos si lleva mas de una semana sin ejecutarse...")
 
-        url = "http://203.0.113.10/pda/"
+        url = System.Configuration.ConfigurationManager.AppSettings("ServidorPDA")
 
         If Login.ComboBoxSede.Text = "" Then
             MessageBox.Show("Seleccione una Sede...")
@@ -1070,7 +1070,7 @@ Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArg
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
 
-        url = "http://203.0.113.10/pda/"
+        url = System.Configuration.ConfigurationManager.AppSettings("ServidorPDA")
 
         Try
             connection.ConnectionString = Login.PDAConeccion
@@ -1526,7 +1526,7 @@ Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArg
         respuesta = ""
         Cursor.Current = Cursors.WaitCursor
         Try
-            Dim path As String = "http://203.0.113.10/pda/versionpda.jsp?m=SAnimal"
+            Dim path As String = System.Configuration.ConfigurationManager.AppSettings("ServidorPDA") & "versionpda.jsp?m=SAnimal"
             Dim requ As System.Net.HttpWebRequest
             Dim respq As System.Net.HttpWebResponse
             Dim ress As String = ""
@@ -1566,7 +1566,7 @@ Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArg
 
             'actualizar
             Dim startupInfo As System.Diagnostics.ProcessStartInfo = New System.Diagnostics.ProcessStartInfo
-            startupInfo.FileName = DLLPath(True) + "Actualizador.exe"
+            startupInfo.FileName = DLLPath(True).Replace("file:", "") + "Actualizador.exe"
             startupInfo.Arguments = "SAnimal"
             System.Diagnostics.Process.Start(startupInfo)
 
@@ -1656,7 +1656,7 @@ Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArg
 
         respuesta = ""
 
-        url = "http://203.0.113.10/pda/"
+        url = System.Configuration.ConfigurationManager.AppSettings("ServidorPDA")
 
         'conectar a sd
         Dim PDAConeccion As String = Login.PDAConeccion

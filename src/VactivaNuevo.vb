@@ -1,11 +1,11 @@
 Imports System.Data.SqlServerCe
 Public Class VactivaNuevo
-    Dim adapter As SqlCeDataAdapter
-    Dim connection As SqlCeConnection
-    Dim command As SqlCeCommand
-    Dim dtset As DataSet
+    Dim adapter As New SqlCeDataAdapter
+    Dim connection As New SqlCeConnection
+    Dim command As New SqlCeCommand
+    Dim dtset As New DataSet
     Dim i As Integer
-    Dim tabla1 As DataTable
+    Dim tabla1 As New DataTable("tabla1")
     Dim resolucion As SizeF
     Dim resolucion2 As SizeF
     Dim resolucion1_1 As SizeF
@@ -20,6 +20,7 @@ Public Class VactivaNuevo
 
     Private Sub VactivaNuevo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
+        resolucion = New SizeF(CurrentAutoScaleDimensions.Width / 96, CurrentAutoScaleDimensions.Height / 96)
         DateTimePicker1.Format = DateTimePickerFormat.Custom
         DateTimePicker1.CustomFormat = "dd/MM/yyyy"
 

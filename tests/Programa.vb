@@ -1,0 +1,91 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports System.Data.SqlServerCe
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs each test as the program runs: on a thread of its own, so that the program's default form
+''' instances are new, on a fresh copy of the database, from a folder holding the handheld's
+''' "SD-MMC card\S_Animal\bk", with message boxes and the InputBox answered and recorded.
+''' </summary>
+Friend Module Programa
+    ''' <summary>What each message box said, in order.</summary>
+    Friend Dialogos As New List(Of String)
+    ''' <summary>Answers to give in order: "Cancel" to a message box, or the InputBox text. Without one, OK.</summary>
+    Friend Respuestas As New Queue(Of String)
+    Friend Carpeta As String
+
+    Friend ReadOnly Property Formas As SAnimal.My.MyProject.MyForms
+        Get
+            Return SAnimal.My.MyProject.Forms
+        End Get
+    End Property
+
+    Friend Sub Ejecutar(ByVal prueba As Action)
+        Dim fallo As Exception = Nothing
+        Dim hilo As New Thread(Sub()
+                                   Dim reloj As New Windows.Forms.Timer With {.Interval = 50}
+                                   AddHandler reloj.Tick, AddressOf Responder
+                                   Try
+                                       Preparar()
+                                       reloj.Start()
+                                       prueba()
+                                   Catch ex As Exception
+                                       fallo = ex
+                                   Finally
+                                       reloj.Dispose()
+                                       For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+                                           f.Dispose()
+                                       Next
+                                   End Try
+                               End Sub)
+        hilo.SetApartmentState(ApartmentState.STA)
+        hilo.Start()
+        hilo.Join()
+        If fallo IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(fallo).Throw()
+    End Sub
+
+    Private Sub Preparar()
+        Dialogos.Clear()
+        Respuestas.Clear()
+        Dim programa As String = Path.GetDirectoryName(GetType(SAnimal.Login).Assembly.Location)
+        File.Delete(Path.Combine(programa, "elladex_pda.sdf"))
+        Dim sqlite As Process = Process.Start(New ProcessStartInfo("sqlite3", """" & Path.Combine(programa, "elladex_pda.sdf") & """") With {.UseShellExecute = False, .RedirectStandardInput = True})
+        sqlite.StandardInput.Write(File.ReadAllText(Path.Combine(programa, "elladex_pda.sql")))
+        sqlite.StandardInput.Close()
+        sqlite.WaitForExit()
+        Carpeta = Path.Combine(Path.GetTempPath, "sanimal-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Path.Combine(Carpeta, "SD-MMC card", "S_Animal", "bk"))
+        Environment.CurrentDirectory = Carpeta
+    End Sub
+
+    Private Sub Responder(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+            If Not f.Visible OrElse f.GetType.Assembly Is GetType(SAnimal.Login).Assembly Then Continue For
+            Dim respuesta As String = If(Respuestas.Count > 0, Respuestas.Dequeue, "")
+            Dim texto As FieldInfo = f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+            If texto IsNot Nothing Then
+                Dialogos.Add(CStr(texto.GetValue(f)))
+                f.DialogResult = If(respuesta = "Cancel", DialogResult.Cancel, DialogResult.OK)
+            Else
+                f.Controls.OfType(Of TextBox).First.Text = respuesta
+                f.DialogResult = DialogResult.OK
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Clicks a form's button by its name, as a user would.</summary>
+    Friend Sub Clic(ByVal forma As Form, ByVal boton As String)
+        CType(forma.Controls.Find(boton, True).First, Button).PerformClick()
+    End Sub
+
+    ''' <summary>Runs a query on the program's database.</summary>
+    Friend Function Consulta(ByVal sql As String) As DataTable
+        Dim ds As New DataSet
+        Dim adaptador As New SqlCeDataAdapter With {.SelectCommand = New SqlCeCommand With {.CommandText = sql, .Connection = New SqlCeConnection With {.ConnectionString = Formas.Login.PDAConeccion}}}
+        adaptador.Fill(ds)
+        Return ds.Tables(0)
+    End Function
+End Module
