@@ -23,13 +23,13 @@ Friend Module Programa
         End Get
     End Property
 
-    Friend Sub Ejecutar(ByVal prueba As Action)
+    Friend Sub Ejecutar(ByVal prueba As Action, Optional ByVal semilla As Boolean = True)
         Dim fallo As Exception = Nothing
         Dim hilo As New Thread(Sub()
                                    Dim reloj As New Windows.Forms.Timer With {.Interval = 50}
                                    AddHandler reloj.Tick, AddressOf Responder
                                    Try
-                                       Preparar()
+                                       Preparar(semilla)
                                        reloj.Start()
                                        prueba()
                                    Catch ex As Exception
@@ -47,13 +47,14 @@ Friend Module Programa
         If fallo IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(fallo).Throw()
     End Sub
 
-    Private Sub Preparar()
+    Private Sub Preparar(ByVal semilla As Boolean)
         Dialogos.Clear()
         Respuestas.Clear()
         Dim programa As String = Path.GetDirectoryName(GetType(SAnimal.Login).Assembly.Location)
         File.Delete(Path.Combine(programa, "elladex_pda.sdf"))
         Dim sqlite As Process = Process.Start(New ProcessStartInfo("sqlite3", """" & Path.Combine(programa, "elladex_pda.sdf") & """") With {.UseShellExecute = False, .RedirectStandardInput = True})
         sqlite.StandardInput.Write(File.ReadAllText(Path.Combine(programa, "elladex_pda.sql")))
+        If semilla Then sqlite.StandardInput.Write(File.ReadAllText(Path.Combine(programa, "semilla.sql")))
         sqlite.StandardInput.Close()
         sqlite.WaitForExit()
         Carpeta = Path.Combine(Path.GetTempPath, "sanimal-" & Guid.NewGuid.ToString("N"))
@@ -76,9 +77,40 @@ Friend Module Programa
         Next
     End Sub
 
-    ''' <summary>Clicks a form's button by its name, as a user would.</summary>
-    Friend Sub Clic(ByVal forma As Form, ByVal boton As String)
-        CType(forma.Controls.Find(boton, True).First, Button).PerformClick()
+    ''' <summary>Clicks a form's control by its name, as a user would.</summary>
+    Friend Sub Clic(ByVal forma As Form, ByVal control As String)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(forma.Controls.Find(control, True).First, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Logs in with a module, as a user does at the start.</summary>
+    Friend Sub Entrar(ByVal modulo As String)
+        Formas.Login.Show()
+        Formas.Login.ComboBoxModulo.Text = modulo
+        Formas.Login.MenuItem1.PerformClick()
+    End Sub
+
+    ''' <summary>Lets the forms' own timers and messages run for a while.</summary>
+    Friend Sub Esperar(ByVal milisegundos As Integer)
+        Dim fin As Date = Date.Now.AddMilliseconds(milisegundos)
+        While Date.Now < fin
+            Application.DoEvents()
+            Thread.Sleep(20)
+        End While
+    End Sub
+
+    ''' <summary>The rows a grid shows.</summary>
+    Friend Function Filas(ByVal grid As DataGrid) As DataTable
+        Return CType(grid.DataSource, DataTable)
+    End Function
+
+    ''' <summary>Runs a command on the program's database.</summary>
+    Friend Sub Ejecuta(ByVal sql As String)
+        Dim conexion As New SqlCeConnection With {.ConnectionString = Formas.Login.PDAConeccion}
+        Dim comando As SqlCeCommand = conexion.CreateCommand
+        comando.CommandText = sql
+        conexion.Open()
+        comando.ExecuteNonQuery()
+        conexion.Close()
     End Sub
 
     ''' <summary>Runs a query on the program's database.</summary>
