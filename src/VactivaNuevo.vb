@@ -5,7 +5,7 @@ Public Class VactivaNuevo
     Dim command As New SqlCeCommand
     Dim dtset As New DataSet
     Dim i As Integer
-    Dim tabla1 As New DataTable("tabla1")
+    Dim WithEvents tabla1 As New DataTable("tabla1")
     Dim resolucion As SizeF
     Dim resolucion2 As SizeF
     Dim resolucion1_1 As SizeF
@@ -51,6 +51,8 @@ Public Class VactivaNuevo
         tabla1.Columns.Add("CE")
         tabla1.Columns.Add("CP")
 
+        ' The handheld's grid has no new-row line, so an empty table shows no rows.
+        tabla1.DefaultView.AllowNew = False
         DataGrid1.DataSource = tabla1
         Dim ts As New DataGridTableStyle
         ' MappingName must match tabla1's TableName, or the style and the width lookups below do
@@ -616,6 +618,14 @@ Public Class VactivaNuevo
             tabla1.Rows.Add(New Object() {(i + 1).ToString(), dtset.Tables(0).Rows(i).Item(5), dtset.Tables(0).Rows(i).Item(6), dtset.Tables(0).Rows(i).Item(1), dtset.Tables(0).Rows(i).Item(2)})
         Next
 
+    End Sub
+
+    ''' <summary>
+    ''' Mono's grid misses rows added to or removed from a table without a new-row line until its
+    ''' binding is refreshed.
+    ''' </summary>
+    Private Sub tabla1_Cambio(ByVal sender As Object, ByVal e As System.EventArgs) Handles tabla1.RowChanged, tabla1.RowDeleted, tabla1.TableCleared
+        CType(BindingContext(tabla1), CurrencyManager).Refresh()
     End Sub
 
     Public Sub limpiarTabla()

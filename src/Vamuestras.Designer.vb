@@ -316,7 +316,6 @@ Partial Class Vamuestras
         Me.DataGrid1.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.DataGrid1.Location = New System.Drawing.Point(7, 286)
         Me.DataGrid1.Name = "DataGrid1"
-        Me.DataGrid1.ReadOnly = True
         Me.DataGrid1.RowHeadersVisible = False
         Me.DataGrid1.Size = New System.Drawing.Size(226, 90)
         Me.DataGrid1.TabIndex = 14

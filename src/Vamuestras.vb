@@ -2,17 +2,12 @@
 ''' Adds a sample to the ficha shown in VamuestrasBase, which fills the lists and boxes.
 ''' </summary>
 Public Class Vamuestras
-    Dim tabla1 As New DataTable("tabla1")
 
     Private Sub Vamuestras_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         DateTimePicker1.Format = DateTimePickerFormat.Custom
         DateTimePicker1.CustomFormat = "dd/MM/yyyy"
         ' Procedencia lists the departamentos, each item ending in its code.
         Listar(ComboBoxProcedencia, Consultar("SELECT NOMB_DPTO_DPT, CODI_DEPA_DPT FROM TDEPARTAMENTOS ORDER BY NOMB_DPTO_DPT"))
-        tabla1.Columns.Add("N")
-        tabla1.Columns.Add("Enfermedad")
-        tabla1.Columns.Add("Prueba")
-        DataGrid1.DataSource = tabla1
     End Sub
 
     Private Sub ComboBoxEspecie_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBoxEspecie.SelectedIndexChanged
@@ -24,10 +19,14 @@ Public Class Vamuestras
     ''' columns 5 and 6 are the disease and test names.
     ''' </summary>
     Public Sub cargarMuestras(ByVal dtset As DataSet)
-        tabla1.Rows.Clear()
+        Dim tabla1 As New DataTable("tabla1")
+        tabla1.Columns.Add("N")
+        tabla1.Columns.Add("Enfermedad")
+        tabla1.Columns.Add("Prueba")
         For i As Integer = 0 To dtset.Tables(0).Rows.Count - 1
             tabla1.Rows.Add(New Object() {(i + 1).ToString(), dtset.Tables(0).Rows(i).Item(5), dtset.Tables(0).Rows(i).Item(6)})
         Next
+        DataGrid1.DataSource = tabla1
     End Sub
 
     ''' <summary>

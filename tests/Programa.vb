@@ -80,6 +80,7 @@ Friend Module Programa
     ''' <summary>Clicks a form's control by its name, as a user would.</summary>
     Friend Sub Clic(ByVal forma As Form, ByVal control As String)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(forma.Controls.Find(control, True).First, {EventArgs.Empty})
+        Application.DoEvents()
     End Sub
 
     ''' <summary>Logs in with a module, as a user does at the start.</summary>
