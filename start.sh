@@ -15,4 +15,4 @@ mono run/servidor/Servidor.exe "$puerto" &
 servidor=$!
 trap 'kill $servidor' EXIT
 cd run
-MONO_IOMAP=all mono "SD-MMC card/S_Animal/SAnimal.exe"
+LANG=C MONO_IOMAP=all mono "SD-MMC card/S_Animal/SAnimal.exe"
