@@ -583,6 +583,7 @@ Partial Class VactivaNuevo
         Me.DataGrid1.Location = New System.Drawing.Point(6, 23)
         Me.DataGrid1.Name = "DataGrid1"
         Me.DataGrid1.RowHeadersVisible = False
+        Me.DataGrid1.CaptionVisible = False
         Me.DataGrid1.Size = New System.Drawing.Size(228, 80)
         Me.DataGrid1.TabIndex = 414
         '
