@@ -98,7 +98,7 @@ Partial Class EditarPredio
         Me.TextBoxCodigo.Location = New System.Drawing.Point(88, 5)
         Me.TextBoxCodigo.Name = "TextBoxCodigo"
         Me.TextBoxCodigo.ReadOnly = True
-        Me.TextBoxCodigo.Size = New System.Drawing.Size(147, 18)
+        Me.TextBoxCodigo.Size = New System.Drawing.Size(134, 18)
         Me.TextBoxCodigo.TabIndex = 0
         '
         'Label2
@@ -115,7 +115,7 @@ Partial Class EditarPredio
         Me.TextBoxProductor.Location = New System.Drawing.Point(88, 25)
         Me.TextBoxProductor.Name = "TextBoxProductor"
         Me.TextBoxProductor.ReadOnly = True
-        Me.TextBoxProductor.Size = New System.Drawing.Size(147, 18)
+        Me.TextBoxProductor.Size = New System.Drawing.Size(134, 18)
         Me.TextBoxProductor.TabIndex = 1
         '
         'Label3
@@ -132,7 +132,7 @@ Partial Class EditarPredio
         Me.TextBoxCodPre.Location = New System.Drawing.Point(88, 45)
         Me.TextBoxCodPre.Name = "TextBoxCodPre"
         Me.TextBoxCodPre.ReadOnly = True
-        Me.TextBoxCodPre.Size = New System.Drawing.Size(147, 18)
+        Me.TextBoxCodPre.Size = New System.Drawing.Size(134, 18)
         Me.TextBoxCodPre.TabIndex = 2
         '
         'Label4
@@ -148,7 +148,7 @@ Partial Class EditarPredio
         Me.TextBoxNombrePredio.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.TextBoxNombrePredio.Location = New System.Drawing.Point(88, 65)
         Me.TextBoxNombrePredio.Name = "TextBoxNombrePredio"
-        Me.TextBoxNombrePredio.Size = New System.Drawing.Size(147, 18)
+        Me.TextBoxNombrePredio.Size = New System.Drawing.Size(134, 18)
         Me.TextBoxNombrePredio.TabIndex = 3
         '
         'Label5
@@ -175,7 +175,7 @@ Partial Class EditarPredio
         Me.RadioButtonPredio.Font = New System.Drawing.Font("Tahoma", 8.0!, System.Drawing.FontStyle.Regular)
         Me.RadioButtonPredio.Location = New System.Drawing.Point(160, 85)
         Me.RadioButtonPredio.Name = "RadioButtonPredio"
-        Me.RadioButtonPredio.Size = New System.Drawing.Size(75, 20)
+        Me.RadioButtonPredio.Size = New System.Drawing.Size(62, 20)
         Me.RadioButtonPredio.TabIndex = 5
         Me.RadioButtonPredio.Text = "Predio"
         '
@@ -192,7 +192,7 @@ Partial Class EditarPredio
         Me.TextBoxArea.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.TextBoxArea.Location = New System.Drawing.Point(88, 107)
         Me.TextBoxArea.Name = "TextBoxArea"
-        Me.TextBoxArea.Size = New System.Drawing.Size(147, 18)
+        Me.TextBoxArea.Size = New System.Drawing.Size(134, 18)
         Me.TextBoxArea.TabIndex = 6
         '
         'Label7
@@ -208,7 +208,7 @@ Partial Class EditarPredio
         Me.TextBoxAltitud.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.TextBoxAltitud.Location = New System.Drawing.Point(88, 127)
         Me.TextBoxAltitud.Name = "TextBoxAltitud"
-        Me.TextBoxAltitud.Size = New System.Drawing.Size(147, 18)
+        Me.TextBoxAltitud.Size = New System.Drawing.Size(134, 18)
         Me.TextBoxAltitud.TabIndex = 7
         '
         'Label8
@@ -224,7 +224,7 @@ Partial Class EditarPredio
         Me.TextBoxLatitud.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.TextBoxLatitud.Location = New System.Drawing.Point(88, 147)
         Me.TextBoxLatitud.Name = "TextBoxLatitud"
-        Me.TextBoxLatitud.Size = New System.Drawing.Size(147, 18)
+        Me.TextBoxLatitud.Size = New System.Drawing.Size(134, 18)
         Me.TextBoxLatitud.TabIndex = 8
         '
         'Label9
@@ -240,7 +240,7 @@ Partial Class EditarPredio
         Me.TextBoxLongitud.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.TextBoxLongitud.Location = New System.Drawing.Point(88, 167)
         Me.TextBoxLongitud.Name = "TextBoxLongitud"
-        Me.TextBoxLongitud.Size = New System.Drawing.Size(147, 18)
+        Me.TextBoxLongitud.Size = New System.Drawing.Size(134, 18)
         Me.TextBoxLongitud.TabIndex = 9
         '
         'Label10
@@ -264,7 +264,7 @@ Partial Class EditarPredio
         Me.TextBoxUdepartamento.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.TextBoxUdepartamento.Location = New System.Drawing.Point(88, 208)
         Me.TextBoxUdepartamento.Name = "TextBoxUdepartamento"
-        Me.TextBoxUdepartamento.Size = New System.Drawing.Size(147, 18)
+        Me.TextBoxUdepartamento.Size = New System.Drawing.Size(134, 18)
         Me.TextBoxUdepartamento.TabIndex = 10
         '
         'Label12
@@ -280,7 +280,7 @@ Partial Class EditarPredio
         Me.TextBoxUprovincia.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.TextBoxUprovincia.Location = New System.Drawing.Point(88, 228)
         Me.TextBoxUprovincia.Name = "TextBoxUprovincia"
-        Me.TextBoxUprovincia.Size = New System.Drawing.Size(147, 18)
+        Me.TextBoxUprovincia.Size = New System.Drawing.Size(134, 18)
         Me.TextBoxUprovincia.TabIndex = 11
         '
         'Label13
@@ -296,7 +296,7 @@ Partial Class EditarPredio
         Me.TextBoxUdistrito.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.TextBoxUdistrito.Location = New System.Drawing.Point(88, 248)
         Me.TextBoxUdistrito.Name = "TextBoxUdistrito"
-        Me.TextBoxUdistrito.Size = New System.Drawing.Size(147, 18)
+        Me.TextBoxUdistrito.Size = New System.Drawing.Size(134, 18)
         Me.TextBoxUdistrito.TabIndex = 12
         '
         'Label14
@@ -312,7 +312,7 @@ Partial Class EditarPredio
         Me.TextBoxUdireccion.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.TextBoxUdireccion.Location = New System.Drawing.Point(88, 268)
         Me.TextBoxUdireccion.Name = "TextBoxUdireccion"
-        Me.TextBoxUdireccion.Size = New System.Drawing.Size(147, 18)
+        Me.TextBoxUdireccion.Size = New System.Drawing.Size(134, 18)
         Me.TextBoxUdireccion.TabIndex = 13
         '
         'Label15
@@ -364,7 +364,7 @@ Partial Class EditarPredio
         Me.TextBoxApaterno.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.TextBoxApaterno.Location = New System.Drawing.Point(88, 371)
         Me.TextBoxApaterno.Name = "TextBoxApaterno"
-        Me.TextBoxApaterno.Size = New System.Drawing.Size(147, 18)
+        Me.TextBoxApaterno.Size = New System.Drawing.Size(134, 18)
         Me.TextBoxApaterno.TabIndex = 17
         '
         'Label17
@@ -380,7 +380,7 @@ Partial Class EditarPredio
         Me.TextBoxAmaterno.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.TextBoxAmaterno.Location = New System.Drawing.Point(88, 391)
         Me.TextBoxAmaterno.Name = "TextBoxAmaterno"
-        Me.TextBoxAmaterno.Size = New System.Drawing.Size(147, 18)
+        Me.TextBoxAmaterno.Size = New System.Drawing.Size(134, 18)
         Me.TextBoxAmaterno.TabIndex = 18
         '
         'Label18
@@ -396,7 +396,7 @@ Partial Class EditarPredio
         Me.TextBoxNombres.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.TextBoxNombres.Location = New System.Drawing.Point(88, 411)
         Me.TextBoxNombres.Name = "TextBoxNombres"
-        Me.TextBoxNombres.Size = New System.Drawing.Size(147, 18)
+        Me.TextBoxNombres.Size = New System.Drawing.Size(134, 18)
         Me.TextBoxNombres.TabIndex = 19
         '
         'Label19
@@ -412,7 +412,7 @@ Partial Class EditarPredio
         Me.TextBoxDireccion.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.TextBoxDireccion.Location = New System.Drawing.Point(88, 431)
         Me.TextBoxDireccion.Name = "TextBoxDireccion"
-        Me.TextBoxDireccion.Size = New System.Drawing.Size(147, 18)
+        Me.TextBoxDireccion.Size = New System.Drawing.Size(134, 18)
         Me.TextBoxDireccion.TabIndex = 20
         '
         'Label20
@@ -429,7 +429,7 @@ Partial Class EditarPredio
         Me.ComboBoxDepartamento.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxDepartamento.Location = New System.Drawing.Point(88, 451)
         Me.ComboBoxDepartamento.Name = "ComboBoxDepartamento"
-        Me.ComboBoxDepartamento.Size = New System.Drawing.Size(147, 19)
+        Me.ComboBoxDepartamento.Size = New System.Drawing.Size(134, 19)
         Me.ComboBoxDepartamento.TabIndex = 21
         '
         'Label21
@@ -446,7 +446,7 @@ Partial Class EditarPredio
         Me.ComboBoxProvincia.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxProvincia.Location = New System.Drawing.Point(88, 471)
         Me.ComboBoxProvincia.Name = "ComboBoxProvincia"
-        Me.ComboBoxProvincia.Size = New System.Drawing.Size(147, 19)
+        Me.ComboBoxProvincia.Size = New System.Drawing.Size(134, 19)
         Me.ComboBoxProvincia.TabIndex = 22
         '
         'Label22
@@ -463,7 +463,7 @@ Partial Class EditarPredio
         Me.ComboBoxDistrito.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxDistrito.Location = New System.Drawing.Point(88, 491)
         Me.ComboBoxDistrito.Name = "ComboBoxDistrito"
-        Me.ComboBoxDistrito.Size = New System.Drawing.Size(147, 19)
+        Me.ComboBoxDistrito.Size = New System.Drawing.Size(134, 19)
         Me.ComboBoxDistrito.TabIndex = 23
         '
         'EditarPredio

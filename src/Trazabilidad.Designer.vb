@@ -82,7 +82,7 @@ Partial Class Trazabilidad
         Me.TextBoxCodigo.Location = New System.Drawing.Point(88, 5)
         Me.TextBoxCodigo.Name = "TextBoxCodigo"
         Me.TextBoxCodigo.ReadOnly = True
-        Me.TextBoxCodigo.Size = New System.Drawing.Size(147, 18)
+        Me.TextBoxCodigo.Size = New System.Drawing.Size(134, 18)
         Me.TextBoxCodigo.TabIndex = 0
         '
         'Label2
@@ -99,7 +99,7 @@ Partial Class Trazabilidad
         Me.TextBoxProductor.Location = New System.Drawing.Point(88, 25)
         Me.TextBoxProductor.Name = "TextBoxProductor"
         Me.TextBoxProductor.ReadOnly = True
-        Me.TextBoxProductor.Size = New System.Drawing.Size(147, 18)
+        Me.TextBoxProductor.Size = New System.Drawing.Size(134, 18)
         Me.TextBoxProductor.TabIndex = 1
         '
         'Label3
@@ -116,7 +116,7 @@ Partial Class Trazabilidad
         Me.TextBoxPredio.Location = New System.Drawing.Point(88, 45)
         Me.TextBoxPredio.Name = "TextBoxPredio"
         Me.TextBoxPredio.ReadOnly = True
-        Me.TextBoxPredio.Size = New System.Drawing.Size(147, 18)
+        Me.TextBoxPredio.Size = New System.Drawing.Size(134, 18)
         Me.TextBoxPredio.TabIndex = 2
         '
         'Label4
@@ -133,7 +133,7 @@ Partial Class Trazabilidad
         Me.TextBoxTraza.Location = New System.Drawing.Point(88, 65)
         Me.TextBoxTraza.Name = "TextBoxTraza"
         Me.TextBoxTraza.ReadOnly = True
-        Me.TextBoxTraza.Size = New System.Drawing.Size(147, 18)
+        Me.TextBoxTraza.Size = New System.Drawing.Size(134, 18)
         Me.TextBoxTraza.TabIndex = 3
         '
         'Label5
@@ -149,7 +149,7 @@ Partial Class Trazabilidad
         Me.TextBoxRoia.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.TextBoxRoia.Location = New System.Drawing.Point(88, 85)
         Me.TextBoxRoia.Name = "TextBoxRoia"
-        Me.TextBoxRoia.Size = New System.Drawing.Size(147, 18)
+        Me.TextBoxRoia.Size = New System.Drawing.Size(134, 18)
         Me.TextBoxRoia.TabIndex = 4
         '
         'Label6
@@ -169,7 +169,7 @@ Partial Class Trazabilidad
         Me.ComboBoxTipo.Items.Add("TAT - TATUAJE")
         Me.ComboBoxTipo.Location = New System.Drawing.Point(88, 105)
         Me.ComboBoxTipo.Name = "ComboBoxTipo"
-        Me.ComboBoxTipo.Size = New System.Drawing.Size(147, 19)
+        Me.ComboBoxTipo.Size = New System.Drawing.Size(134, 19)
         Me.ComboBoxTipo.TabIndex = 5
         '
         'Label7
@@ -185,7 +185,7 @@ Partial Class Trazabilidad
         Me.TextBoxCracteristica.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.TextBoxCracteristica.Location = New System.Drawing.Point(88, 125)
         Me.TextBoxCracteristica.Name = "TextBoxCracteristica"
-        Me.TextBoxCracteristica.Size = New System.Drawing.Size(147, 18)
+        Me.TextBoxCracteristica.Size = New System.Drawing.Size(134, 18)
         Me.TextBoxCracteristica.TabIndex = 6
         '
         'Label8
@@ -208,7 +208,7 @@ Partial Class Trazabilidad
         Me.ComboBoxEspecie.Items.Add("PORCINO                                                                                              POR")
         Me.ComboBoxEspecie.Location = New System.Drawing.Point(88, 145)
         Me.ComboBoxEspecie.Name = "ComboBoxEspecie"
-        Me.ComboBoxEspecie.Size = New System.Drawing.Size(147, 19)
+        Me.ComboBoxEspecie.Size = New System.Drawing.Size(134, 19)
         Me.ComboBoxEspecie.TabIndex = 7
         '
         'Label9
@@ -224,7 +224,7 @@ Partial Class Trazabilidad
         Me.ComboBoxRaza.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxRaza.Location = New System.Drawing.Point(88, 165)
         Me.ComboBoxRaza.Name = "ComboBoxRaza"
-        Me.ComboBoxRaza.Size = New System.Drawing.Size(147, 19)
+        Me.ComboBoxRaza.Size = New System.Drawing.Size(134, 19)
         Me.ComboBoxRaza.TabIndex = 8
         '
         'Label10
@@ -240,7 +240,7 @@ Partial Class Trazabilidad
         Me.ComboBoxCategoria.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxCategoria.Location = New System.Drawing.Point(88, 185)
         Me.ComboBoxCategoria.Name = "ComboBoxCategoria"
-        Me.ComboBoxCategoria.Size = New System.Drawing.Size(147, 19)
+        Me.ComboBoxCategoria.Size = New System.Drawing.Size(134, 19)
         Me.ComboBoxCategoria.TabIndex = 9
         '
         'ComboBoxFecha
@@ -309,7 +309,7 @@ Partial Class Trazabilidad
         Me.TextBoxEdia.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.TextBoxEdia.Location = New System.Drawing.Point(190, 245)
         Me.TextBoxEdia.Name = "TextBoxEdia"
-        Me.TextBoxEdia.Size = New System.Drawing.Size(45, 18)
+        Me.TextBoxEdia.Size = New System.Drawing.Size(32, 18)
         Me.TextBoxEdia.TabIndex = 15
         '
         'Label13
@@ -325,7 +325,7 @@ Partial Class Trazabilidad
         Me.ButtonVer.Font = New System.Drawing.Font("Tahoma", 8.0!, System.Drawing.FontStyle.Bold)
         Me.ButtonVer.Location = New System.Drawing.Point(88, 265)
         Me.ButtonVer.Name = "ButtonVer"
-        Me.ButtonVer.Size = New System.Drawing.Size(147, 20)
+        Me.ButtonVer.Size = New System.Drawing.Size(134, 20)
         Me.ButtonVer.TabIndex = 16
         Me.ButtonVer.Text = ""
         '

@@ -81,7 +81,7 @@ Partial Class Vamuestras
         Me.TextBoxPredio.Location = New System.Drawing.Point(88, 5)
         Me.TextBoxPredio.Name = "TextBoxPredio"
         Me.TextBoxPredio.ReadOnly = True
-        Me.TextBoxPredio.Size = New System.Drawing.Size(147, 18)
+        Me.TextBoxPredio.Size = New System.Drawing.Size(134, 18)
         Me.TextBoxPredio.TabIndex = 0
         '
         'Label2
@@ -98,7 +98,7 @@ Partial Class Vamuestras
         Me.TextBoxVigilancia.Location = New System.Drawing.Point(88, 25)
         Me.TextBoxVigilancia.Name = "TextBoxVigilancia"
         Me.TextBoxVigilancia.ReadOnly = True
-        Me.TextBoxVigilancia.Size = New System.Drawing.Size(147, 18)
+        Me.TextBoxVigilancia.Size = New System.Drawing.Size(134, 18)
         Me.TextBoxVigilancia.TabIndex = 1
         '
         'Label3
@@ -114,7 +114,7 @@ Partial Class Vamuestras
         Me.ComboBoxTipoMuestra.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxTipoMuestra.Location = New System.Drawing.Point(88, 45)
         Me.ComboBoxTipoMuestra.Name = "ComboBoxTipoMuestra"
-        Me.ComboBoxTipoMuestra.Size = New System.Drawing.Size(147, 19)
+        Me.ComboBoxTipoMuestra.Size = New System.Drawing.Size(134, 19)
         Me.ComboBoxTipoMuestra.TabIndex = 2
         '
         'Label4
@@ -137,7 +137,7 @@ Partial Class Vamuestras
         Me.ComboBoxEspecie.Items.Add("PORCINO                                                                                              POR")
         Me.ComboBoxEspecie.Location = New System.Drawing.Point(88, 65)
         Me.ComboBoxEspecie.Name = "ComboBoxEspecie"
-        Me.ComboBoxEspecie.Size = New System.Drawing.Size(147, 19)
+        Me.ComboBoxEspecie.Size = New System.Drawing.Size(134, 19)
         Me.ComboBoxEspecie.TabIndex = 3
         '
         'Label5
@@ -153,7 +153,7 @@ Partial Class Vamuestras
         Me.ComboBoxRaza.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxRaza.Location = New System.Drawing.Point(88, 85)
         Me.ComboBoxRaza.Name = "ComboBoxRaza"
-        Me.ComboBoxRaza.Size = New System.Drawing.Size(147, 19)
+        Me.ComboBoxRaza.Size = New System.Drawing.Size(134, 19)
         Me.ComboBoxRaza.TabIndex = 4
         '
         'Label6
@@ -169,7 +169,7 @@ Partial Class Vamuestras
         Me.ComboBoxCategoria.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxCategoria.Location = New System.Drawing.Point(88, 105)
         Me.ComboBoxCategoria.Name = "ComboBoxCategoria"
-        Me.ComboBoxCategoria.Size = New System.Drawing.Size(147, 19)
+        Me.ComboBoxCategoria.Size = New System.Drawing.Size(134, 19)
         Me.ComboBoxCategoria.TabIndex = 5
         '
         'Label7
@@ -189,7 +189,7 @@ Partial Class Vamuestras
         Me.ComboBoxTipoIden.Items.Add("TAT - TATUAJE")
         Me.ComboBoxTipoIden.Location = New System.Drawing.Point(88, 125)
         Me.ComboBoxTipoIden.Name = "ComboBoxTipoIden"
-        Me.ComboBoxTipoIden.Size = New System.Drawing.Size(147, 19)
+        Me.ComboBoxTipoIden.Size = New System.Drawing.Size(134, 19)
         Me.ComboBoxTipoIden.TabIndex = 6
         '
         'Label8
@@ -205,7 +205,7 @@ Partial Class Vamuestras
         Me.TextBoxRoia.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.TextBoxRoia.Location = New System.Drawing.Point(88, 145)
         Me.TextBoxRoia.Name = "TextBoxRoia"
-        Me.TextBoxRoia.Size = New System.Drawing.Size(147, 18)
+        Me.TextBoxRoia.Size = New System.Drawing.Size(134, 18)
         Me.TextBoxRoia.TabIndex = 7
         '
         'Label9
@@ -232,7 +232,7 @@ Partial Class Vamuestras
         Me.ComboBoxTiempo.Items.Add("A - AÑOS")
         Me.ComboBoxTiempo.Location = New System.Drawing.Point(143, 165)
         Me.ComboBoxTiempo.Name = "ComboBoxTiempo"
-        Me.ComboBoxTiempo.Size = New System.Drawing.Size(92, 19)
+        Me.ComboBoxTiempo.Size = New System.Drawing.Size(79, 19)
         Me.ComboBoxTiempo.TabIndex = 9
         '
         'Label10
@@ -250,7 +250,7 @@ Partial Class Vamuestras
         Me.ComboBoxSexo.Items.Add("H - HEMBRA")
         Me.ComboBoxSexo.Location = New System.Drawing.Point(88, 185)
         Me.ComboBoxSexo.Name = "ComboBoxSexo"
-        Me.ComboBoxSexo.Size = New System.Drawing.Size(147, 19)
+        Me.ComboBoxSexo.Size = New System.Drawing.Size(134, 19)
         Me.ComboBoxSexo.TabIndex = 10
         '
         'Label11
@@ -266,7 +266,7 @@ Partial Class Vamuestras
         Me.TextBoxCantidad.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.TextBoxCantidad.Location = New System.Drawing.Point(88, 205)
         Me.TextBoxCantidad.Name = "TextBoxCantidad"
-        Me.TextBoxCantidad.Size = New System.Drawing.Size(147, 18)
+        Me.TextBoxCantidad.Size = New System.Drawing.Size(134, 18)
         Me.TextBoxCantidad.TabIndex = 11
         '
         'Label12
@@ -282,7 +282,7 @@ Partial Class Vamuestras
         Me.ComboBoxProcedencia.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxProcedencia.Location = New System.Drawing.Point(88, 225)
         Me.ComboBoxProcedencia.Name = "ComboBoxProcedencia"
-        Me.ComboBoxProcedencia.Size = New System.Drawing.Size(147, 19)
+        Me.ComboBoxProcedencia.Size = New System.Drawing.Size(134, 19)
         Me.ComboBoxProcedencia.TabIndex = 12
         '
         'Label13
@@ -317,7 +317,7 @@ Partial Class Vamuestras
         Me.DataGrid1.Location = New System.Drawing.Point(7, 286)
         Me.DataGrid1.Name = "DataGrid1"
         Me.DataGrid1.RowHeadersVisible = False
-        Me.DataGrid1.Size = New System.Drawing.Size(226, 90)
+        Me.DataGrid1.Size = New System.Drawing.Size(215, 90)
         Me.DataGrid1.TabIndex = 14
         '
         'Vamuestras
