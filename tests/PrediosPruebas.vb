@@ -55,6 +55,10 @@ Public Class PrediosPruebas
                      productores.MenuItem2.PerformClick()
                      Assert.True(Formas.Login.Visible)
                      Assert.False(productores.Visible)
+
+                     Ejecuta("INSERT INTO PRODUCTORES_PADRON (CODI_PROD_PRO, APEL_PATE_PRO, APEL_MATE_PRO, NOMB_PROD_PRO, PDA) VALUES ('0280000003', 'TORRES', 'RAMOS', 'CARLOS', 2)")
+                     Formas.Login.MenuItem1.PerformClick()
+                     Assert.Equal(3, Filas(productores.DataGrid1).Rows.Count)
                  End Sub)
     End Sub
 
