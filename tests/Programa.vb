@@ -1,7 +1,6 @@
 Imports System.IO
 Imports System.Reflection
 Imports System.Threading
-Imports System.Data.SqlServerCe
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -106,19 +105,11 @@ Friend Module Programa
 
     ''' <summary>Runs a command on the program's database.</summary>
     Friend Sub Ejecuta(ByVal sql As String)
-        Dim conexion As New SqlCeConnection With {.ConnectionString = Formas.Login.PDAConeccion}
-        Dim comando As SqlCeCommand = conexion.CreateCommand
-        comando.CommandText = sql
-        conexion.Open()
-        comando.ExecuteNonQuery()
-        conexion.Close()
+        SAnimal.Datos.Ejecutar(sql)
     End Sub
 
     ''' <summary>Runs a query on the program's database.</summary>
     Friend Function Consulta(ByVal sql As String) As DataTable
-        Dim ds As New DataSet
-        Dim adaptador As New SqlCeDataAdapter With {.SelectCommand = New SqlCeCommand With {.CommandText = sql, .Connection = New SqlCeConnection With {.ConnectionString = Formas.Login.PDAConeccion}}}
-        adaptador.Fill(ds)
-        Return ds.Tables(0)
+        Return SAnimal.Datos.Consultar(sql)
     End Function
 End Module
