@@ -63,6 +63,7 @@ Partial Class Login
         '
         'ComboBoxUsuario
         '
+        Me.ComboBoxUsuario.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxUsuario.Items.Add("Demo1")
         Me.ComboBoxUsuario.Location = New System.Drawing.Point(88, 144)
         Me.ComboBoxUsuario.Name = "ComboBoxUsuario"
@@ -120,6 +121,7 @@ Partial Class Login
         '
         'ComboBoxModulo
         '
+        Me.ComboBoxModulo.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxModulo.Items.Add("Trazabilidad")
         Me.ComboBoxModulo.Items.Add("Vigilancia Activa")
         Me.ComboBoxModulo.Items.Add("Ocurrecias")

@@ -134,6 +134,7 @@ Partial Class OMsanitaria
         '
         'ComboBoxEspecie
         '
+        Me.ComboBoxEspecie.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxEspecie.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxEspecie.Items.Add("ABEJA                                                                                                API")
         Me.ComboBoxEspecie.Items.Add("ALPACA                                                                                               ALP")
@@ -244,6 +245,7 @@ Partial Class OMsanitaria
         '
         'ComboBoxMS
         '
+        Me.ComboBoxMS.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxMS.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxMS.Items.Add("CAPACITACIÓN                                                                        14")
         Me.ComboBoxMS.Items.Add("COORDINACIÓN CON OTRAS ENTIDADES COMPETENTES                                                                        15")

@@ -104,6 +104,7 @@ Partial Class OMuestras
         '
         'ComboBoxEnfermedad
         '
+        Me.ComboBoxEnfermedad.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxEnfermedad.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxEnfermedad.Location = New System.Drawing.Point(88, 45)
         Me.ComboBoxEnfermedad.Name = "ComboBoxEnfermedad"
@@ -120,6 +121,7 @@ Partial Class OMuestras
         '
         'ComboBoxPrueba
         '
+        Me.ComboBoxPrueba.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxPrueba.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxPrueba.Location = New System.Drawing.Point(88, 65)
         Me.ComboBoxPrueba.Name = "ComboBoxPrueba"
@@ -136,6 +138,7 @@ Partial Class OMuestras
         '
         'ComboBoxEspecie
         '
+        Me.ComboBoxEspecie.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxEspecie.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxEspecie.Items.Add("ABEJA                                                                                                API")
         Me.ComboBoxEspecie.Items.Add("ALPACA                                                                                               ALP")
@@ -172,6 +175,7 @@ Partial Class OMuestras
         '
         'ComboBoxMuestra
         '
+        Me.ComboBoxMuestra.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxMuestra.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxMuestra.Items.Add("HECES                                                                                                HEC")
         Me.ComboBoxMuestra.Items.Add("HISOPADO                                                                                             HIS")
@@ -241,6 +245,7 @@ Partial Class OMuestras
         '
         'ComboBoxSexo
         '
+        Me.ComboBoxSexo.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxSexo.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxSexo.Items.Add("M - MACHO")
         Me.ComboBoxSexo.Items.Add("H - HEMBRA")

@@ -103,6 +103,7 @@ Partial Class Transacciones
         '
         'ComboBox3
         '
+        Me.ComboBox3.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox3.Location = New System.Drawing.Point(5, 85)
         Me.ComboBox3.Name = "ComboBox3"
         Me.ComboBox3.Size = New System.Drawing.Size(230, 22)
@@ -115,6 +116,7 @@ Partial Class Transacciones
         '
         'ComboBoxAno
         '
+        Me.ComboBoxAno.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxAno.Items.Add("2008")
         Me.ComboBoxAno.Items.Add("2009")
         Me.ComboBoxAno.Items.Add("2010")

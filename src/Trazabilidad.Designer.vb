@@ -162,6 +162,7 @@ Partial Class Trazabilidad
         '
         'ComboBoxTipo
         '
+        Me.ComboBoxTipo.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxTipo.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxTipo.Items.Add("ARE - ARETE")
         Me.ComboBoxTipo.Items.Add("CHA - CHAPA")
@@ -198,6 +199,7 @@ Partial Class Trazabilidad
         '
         'ComboBoxEspecie
         '
+        Me.ComboBoxEspecie.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxEspecie.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxEspecie.Items.Add("ALPACA                                                                                               ALP")
         Me.ComboBoxEspecie.Items.Add("AVE                                                                                                  AVE")
@@ -221,6 +223,7 @@ Partial Class Trazabilidad
         '
         'ComboBoxRaza
         '
+        Me.ComboBoxRaza.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxRaza.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxRaza.Location = New System.Drawing.Point(88, 165)
         Me.ComboBoxRaza.Name = "ComboBoxRaza"
@@ -237,6 +240,7 @@ Partial Class Trazabilidad
         '
         'ComboBoxCategoria
         '
+        Me.ComboBoxCategoria.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxCategoria.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxCategoria.Location = New System.Drawing.Point(88, 185)
         Me.ComboBoxCategoria.Name = "ComboBoxCategoria"

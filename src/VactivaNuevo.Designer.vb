@@ -255,6 +255,7 @@ Partial Class VactivaNuevo
         '
         'ComboBoxMotivo
         '
+        Me.ComboBoxMotivo.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxMotivo.Font = New System.Drawing.Font("Tahoma", 8.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxMotivo.Items.Add("Actividades de Vigilancia                                                 3")
         Me.ComboBoxMotivo.Items.Add("Carcaterizacion en Porcinos                                                 E")
@@ -288,6 +289,7 @@ Partial Class VactivaNuevo
         '
         'ComboBoxExplotacion
         '
+        Me.ComboBoxExplotacion.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxExplotacion.Font = New System.Drawing.Font("Tahoma", 8.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxExplotacion.Items.Add("ANIMAL SILVESTRE                                                                             27")
         Me.ComboBoxExplotacion.Items.Add("APICULTURA                                                                                     21")
@@ -331,6 +333,7 @@ Partial Class VactivaNuevo
         '
         'ComboBoxCrianza
         '
+        Me.ComboBoxCrianza.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxCrianza.Font = New System.Drawing.Font("Tahoma", 8.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxCrianza.Items.Add("Intensiva                                                           01")
         Me.ComboBoxCrianza.Items.Add("Mixta                                                                 02 ")
@@ -563,6 +566,7 @@ Partial Class VactivaNuevo
         '
         'ComboBoxPrueba
         '
+        Me.ComboBoxPrueba.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxPrueba.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxPrueba.Location = New System.Drawing.Point(120, 104)
         Me.ComboBoxPrueba.Name = "ComboBoxPrueba"
@@ -571,6 +575,7 @@ Partial Class VactivaNuevo
         '
         'ComboBoxEnfermedad
         '
+        Me.ComboBoxEnfermedad.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxEnfermedad.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxEnfermedad.Location = New System.Drawing.Point(6, 104)
         Me.ComboBoxEnfermedad.Name = "ComboBoxEnfermedad"

@@ -531,6 +531,7 @@ Public Class VactivaNuevo
                 ' Reached only after the header and every test row have been inserted without an
                 ' exception.
                 Predios.irVigilancia()
+                Me.Hide()
 
             Catch ex As Exception
                 MessageBox.Show(ex.ToString)
@@ -621,11 +622,16 @@ Public Class VactivaNuevo
     End Sub
 
     ''' <summary>
-    ''' Mono's grid misses rows added to or removed from a table without a new-row line until its
-    ''' binding is refreshed.
+    ''' Mono's grid, bound to a table without a new-row line, fails when that table gains its first
+    ''' row and from then on keeps its current row on the first. So it lets go of tabla1 while rows
+    ''' change and takes it back after, which also shows the rows it would otherwise miss.
     ''' </summary>
+    Private Sub tabla1_Cambiando(ByVal sender As Object, ByVal e As System.EventArgs) Handles tabla1.RowChanging, tabla1.RowDeleting, tabla1.TableClearing
+        DataGrid1.DataSource = Nothing
+    End Sub
+
     Private Sub tabla1_Cambio(ByVal sender As Object, ByVal e As System.EventArgs) Handles tabla1.RowChanged, tabla1.RowDeleted, tabla1.TableCleared
-        CType(BindingContext(tabla1), CurrencyManager).Refresh()
+        DataGrid1.DataSource = tabla1
     End Sub
 
     Public Sub limpiarTabla()

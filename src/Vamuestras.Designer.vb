@@ -111,6 +111,7 @@ Partial Class Vamuestras
         '
         'ComboBoxTipoMuestra
         '
+        Me.ComboBoxTipoMuestra.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxTipoMuestra.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxTipoMuestra.Location = New System.Drawing.Point(88, 45)
         Me.ComboBoxTipoMuestra.Name = "ComboBoxTipoMuestra"
@@ -127,6 +128,7 @@ Partial Class Vamuestras
         '
         'ComboBoxEspecie
         '
+        Me.ComboBoxEspecie.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxEspecie.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxEspecie.Items.Add("ALPACA                                                                                               ALP")
         Me.ComboBoxEspecie.Items.Add("AVE                                                                                                  AVE")
@@ -150,6 +152,7 @@ Partial Class Vamuestras
         '
         'ComboBoxRaza
         '
+        Me.ComboBoxRaza.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxRaza.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxRaza.Location = New System.Drawing.Point(88, 85)
         Me.ComboBoxRaza.Name = "ComboBoxRaza"
@@ -166,6 +169,7 @@ Partial Class Vamuestras
         '
         'ComboBoxCategoria
         '
+        Me.ComboBoxCategoria.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxCategoria.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxCategoria.Location = New System.Drawing.Point(88, 105)
         Me.ComboBoxCategoria.Name = "ComboBoxCategoria"
@@ -182,6 +186,7 @@ Partial Class Vamuestras
         '
         'ComboBoxTipoIden
         '
+        Me.ComboBoxTipoIden.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxTipoIden.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxTipoIden.Items.Add("ARE - ARETE")
         Me.ComboBoxTipoIden.Items.Add("CHA - CHAPA")
@@ -226,6 +231,7 @@ Partial Class Vamuestras
         '
         'ComboBoxTiempo
         '
+        Me.ComboBoxTiempo.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxTiempo.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxTiempo.Items.Add("D - DIAS")
         Me.ComboBoxTiempo.Items.Add("M - MESES")
@@ -245,6 +251,7 @@ Partial Class Vamuestras
         '
         'ComboBoxSexo
         '
+        Me.ComboBoxSexo.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxSexo.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxSexo.Items.Add("M - MACHO")
         Me.ComboBoxSexo.Items.Add("H - HEMBRA")
@@ -279,6 +286,7 @@ Partial Class Vamuestras
         '
         'ComboBoxProcedencia
         '
+        Me.ComboBoxProcedencia.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxProcedencia.Font = New System.Drawing.Font("Tahoma", 7.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxProcedencia.Location = New System.Drawing.Point(88, 225)
         Me.ComboBoxProcedencia.Name = "ComboBoxProcedencia"

@@ -134,7 +134,7 @@ Public Class VigilanciaBase
             VactivaNuevo.TextBoxVigilancia.Text = ds.Tables(0).Rows(0).Item(0)
             ' If the record row is missing or this date is null, an exception is thrown here. The
             ' empty catch then leaves this form open and VactivaNuevo unshown.
-            VactivaNuevo.DateTimePicker1.Value = ds.Tables(0).Rows(0).Item(19)
+            VactivaNuevo.DateTimePicker1.Value = ds.Tables(0).Rows(0).Item(22)
             ' The technification flag is stored as "S", while the four sub-flags are stored as
             ' "1".
             VactivaNuevo.CheckBoxTecnificado.Checked = ds.Tables(0).Rows(0).Item(12).ToString.Equals("S")

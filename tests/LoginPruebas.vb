@@ -31,7 +31,7 @@ Public Class LoginPruebas
                      Formas.Login.Show()
                      Formas.Login.ComboBoxSede.Text = ""
                      Formas.Login.ComboBoxModulo.SelectedIndex = -1
-                     Formas.Login.ComboBoxUsuario.Text = ""
+                     Formas.Login.ComboBoxUsuario.SelectedIndex = -1
                      Formas.Login.TextBoxContraseña.Text = ""
                      Formas.Login.MenuItem1.PerformClick()
                      Assert.Equal({"* Seleccione una Sede." & vbCrLf & "* Seleccione un Módulo." & vbCrLf & "* Seleccione un Usuario." & vbCrLf & "* Escriba una Contraseña." & vbCrLf}, Dialogos)

@@ -99,6 +99,31 @@ Public Class OcurrenciasPruebas
                      Dim fila As DataRow = Consulta("SELECT * FROM NOTIFICACIONES_TOMA_MUESTRAS").Rows(0)
                      Assert.Equal({"0000000501", "1", "PE000101", "2", "4", "M", "BRU", "BOV", "RBT", "SUE", "1"},
                                   fila.ItemArray.Where(Function(v, i) i <> 5).Select(Function(v) v.ToString))
+                     Clic(muestras, "Button1")
+                     Assert.Equal("", muestra.ComboBoxEnfermedad.Text)
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Especie_enfermedad_prueba_y_medida_elegidas_muestran_su_nombre()
+        Ejecutar(Sub()
+                     AbrirOcurrencias()
+                     Clic(Formas.OcurrenciasBase, "Button1")
+                     Clic(Formas.BaseOms, "Button1")
+                     Dim medida As SAnimal.OMsanitaria = Formas.OMsanitaria
+                     medida.ComboBoxEspecie.SelectedIndex = 3
+                     medida.ComboBoxMS.SelectedIndex = 2
+                     Assert.True(MuestraNombre(medida.ComboBoxEspecie))
+                     Assert.True(MuestraNombre(medida.ComboBoxMS))
+                     medida.MenuItem2.PerformClick()
+                     Formas.BaseOms.MenuItem2.PerformClick()
+                     Clic(Formas.OcurrenciasBase, "Button2")
+                     Clic(Formas.BaseOm, "Button1")
+                     Dim muestra As SAnimal.OMuestras = Formas.OMuestras
+                     muestra.ComboBoxEnfermedad.SelectedIndex = 0
+                     muestra.ComboBoxPrueba.SelectedIndex = 1
+                     Assert.True(MuestraNombre(muestra.ComboBoxEnfermedad))
+                     Assert.True(MuestraNombre(muestra.ComboBoxPrueba))
                  End Sub)
     End Sub
 

@@ -82,10 +82,26 @@ Friend Module Programa
         Application.DoEvents()
     End Sub
 
+    ''' <summary>Clicks a grid's row, as a user does.</summary>
+    Friend Sub ClicFila(ByVal grid As DataGrid, ByVal fila As Integer)
+        Dim celda As Drawing.Rectangle = grid.GetCellBounds(fila, 1)
+        Dim raton As New MouseEventArgs(MouseButtons.Left, 1, celda.X + 5, celda.Y + 5, 0)
+        GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {raton})
+        GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {raton})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Whether a combo draws text at its left, where the name of a padded item begins.</summary>
+    Friend Function MuestraNombre(ByVal combo As ComboBox) As Boolean
+        Dim imagen As New Drawing.Bitmap(combo.Width, combo.Height)
+        combo.DrawToBitmap(imagen, New Drawing.Rectangle(0, 0, combo.Width, combo.Height))
+        Return Enumerable.Range(3, 37).Any(Function(x) Enumerable.Range(3, combo.Height - 6).Any(Function(y) imagen.GetPixel(x, y).GetBrightness < 0.4))
+    End Function
+
     ''' <summary>Logs in with a module, as a user does at the start.</summary>
     Friend Sub Entrar(ByVal modulo As String)
         Formas.Login.Show()
-        Formas.Login.ComboBoxModulo.Text = modulo
+        Formas.Login.ComboBoxModulo.SelectedItem = modulo
         Formas.Login.MenuItem1.PerformClick()
     End Sub
 

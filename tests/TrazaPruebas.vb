@@ -51,6 +51,12 @@ Public Class TrazaPruebas
 
                      Clic(Formas.Traza, "Button1")
                      Assert.Equal("9000000002", animal.TextBoxTraza.Text)
+                     animal.TextBoxRoia.Text = "PE000998"
+                     animal.ComboBoxTipo.SelectedIndex = 0
+                     animal.ComboBoxEspecie.SelectedIndex = 6
+                     animal.MenuItem1.PerformClick()
+                     fila = Consulta("SELECT * FROM ANIMALES_PADRON WHERE CODI_ANIM_ANI='9000000002'").Rows(0)
+                     Assert.Equal({"POR", "", ""}, {fila("ESPE_ANIM_ANI"), fila("RAZA_ANIM_RAZ"), fila("CATE_ANIM_CAT")})
                  End Sub)
     End Sub
 

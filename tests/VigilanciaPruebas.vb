@@ -12,6 +12,7 @@ Public Class VigilanciaPruebas
     Friend Shared Sub NuevaFicha()
         Clic(Formas.VigilanciaBase, "Button1")
         Dim ficha As SAnimal.VactivaNuevo = Formas.VactivaNuevo
+        ficha.DateTimePicker1.Value = New Date(2015, 6, 1)
         ficha.TabControl1.SelectedIndex = 1
         ficha.ComboBoxEnfermedad.SelectedIndex = 0
         ficha.ComboBoxPrueba.SelectedIndex = 0
@@ -60,8 +61,10 @@ Public Class VigilanciaPruebas
 
                      NuevaFicha()
                      Assert.Empty(Dialogos)
+                     Assert.False(ficha.Visible)
+                     Assert.True(Formas.VigilanciaBase.Visible)
                      Assert.Equal(2, Filas(Formas.VigilanciaBase.DataGrid1).Rows.Count)
-                     Dim fila As DataRow = Consulta("SELECT * FROM VIGILANCIA_ACTIVA WHERE CODI_FICHA_SIT='9000000001'").Rows(0)
+                     Dim fila As DataRow = Consulta("SELECT * FROM VIGILANCIA_ACTIVA WHERE CODI_FICHA_SIT='9000000001'").Rows.Cast(Of DataRow).Single
                      Assert.Equal({"028", "0280000001", "0280000101", "S", "1", "", "3", "01", "08", "12", "SIN NOVEDAD", "1"},
                                   {fila("CODI_SEDE_SED"), fila("CODI_PROD_PRO"), fila("CODI_PRED_PRE"), fila("FLAG_TECN_SIT"), fila("ASES_TECN_SIT"), fila("INST_TECN_SIT"),
                                    fila("TIPO_VIGI_ACT"), fila("TIPO_CRIA_CRI"), fila("TIPO_EXPL_ANI"), fila("POBL_BOVI_SIT").ToString, fila("OBSE_VIGI_ACT"), fila("PDA").ToString})
@@ -71,6 +74,7 @@ Public Class VigilanciaPruebas
                      Clic(Formas.VigilanciaBase, "Button1")
                      Assert.Equal("9000000002", ficha.TextBoxVigilancia.Text)
                      Assert.Equal(0, Filas(ficha.DataGrid1).Rows.Count)
+                     Assert.Equal("", ficha.ComboBoxPrueba.Text)
                  End Sub)
     End Sub
 
@@ -87,13 +91,17 @@ Public Class VigilanciaPruebas
                                    "* Selecciones por lo menos una Prueba Solicitada." & vbCrLf & "* Seleccione un Motivo." & vbCrLf & "* Seleccione un Tipo de Crianza." & vbCrLf & "* Seleccione un Tipo de Explotación." & vbCrLf}, Dialogos)
 
                      ficha.ComboBoxEnfermedad.SelectedIndex = 0
-                     ficha.ComboBoxPrueba.SelectedIndex = 0
-                     Clic(ficha, "Button1")
-                     ficha.ComboBoxPrueba.SelectedIndex = 1
-                     Clic(ficha, "Button1")
-                     ficha.DataGrid1.CurrentRowIndex = 0
+                     For Each prueba As Integer In {0, 1, 0}
+                         ficha.ComboBoxPrueba.SelectedIndex = prueba
+                         Clic(ficha, "Button1")
+                     Next
+                     ClicFila(ficha.DataGrid1, 1)
                      Clic(ficha, "Button2")
-                     Assert.Equal({"ROSA DE BENGALA"}, Filas(ficha.DataGrid1).Rows.Cast(Of DataRow).Select(Function(f) f("Prueba").ToString.Trim))
+                     Assert.Equal({"1", "3"}, Filas(ficha.DataGrid1).Rows.Cast(Of DataRow).Select(Function(f) f("N").ToString))
+                     ficha.ComboBoxEnfermedad.SelectedIndex = 1
+                     Clic(ficha, "Button1")
+                     Assert.Equal("Seleccione Enfermedad/Prueba.", Dialogos(2))
+                     Assert.Equal(2, Filas(ficha.DataGrid1).Rows.Count)
 
                      Clic(ficha, "CheckBoxTecnificado")
                      Assert.True(ficha.CheckBoxAT.Enabled)
@@ -127,6 +135,7 @@ Public Class VigilanciaPruebas
                      Assert.True(ficha.CheckBoxTecnificado.Checked)
                      Assert.True(ficha.CheckBoxAT.Checked)
                      Assert.Equal({"ELISA INDIRECTA"}, Filas(ficha.DataGrid1).Rows.Cast(Of DataRow).Select(Function(f) f("Prueba").ToString.Trim))
+                     Assert.Equal(New Date(2015, 6, 1), ficha.DateTimePicker1.Value.Date)
                  End Sub)
     End Sub
 
@@ -168,6 +177,15 @@ Public Class VigilanciaPruebas
                      Assert.Equal({"0000000100", "1", "1", "028", "SUE", "3", "H", "102", "13", "2", "0280000001", "ARE", "BOV", "0280000101", "A", "1", "15", "PE000101"},
                                   fila.ItemArray.Where(Function(v, i) i <> 3 AndAlso i <> 6 AndAlso i <> 18).Select(Function(v) v.ToString))
 
+                     Clic(muestras, "Button1")
+                     muestra.ComboBoxTipoMuestra.SelectedIndex = 2
+                     muestra.ComboBoxEspecie.SelectedIndex = 6
+                     muestra.TextBoxCantidad.Text = "1"
+                     muestra.MenuItem1.PerformClick()
+                     Dim cerdo As DataRow = Consulta("SELECT * FROM VIGILANCIA_ACTIVA_MUESTRAS WHERE CODI_MUES_ANT='2'").Rows(0)
+                     Assert.Equal({"POR", "", ""}, {cerdo("ESPE_ANIM_ANI"), cerdo("RAZA_MUES_MUE"), cerdo("CATE_ANIM_CAT")})
+
+                     muestras.DataGrid1.CurrentRowIndex = 0
                      Clic(muestras, "Button2")
                      Assert.Empty(Dialogos)
                      Assert.True(muestra.Visible)
