@@ -185,7 +185,6 @@ Public Class VigilanciaPruebas
                      Dim cerdo As DataRow = Consulta("SELECT * FROM VIGILANCIA_ACTIVA_MUESTRAS WHERE CODI_MUES_ANT='2'").Rows(0)
                      Assert.Equal({"POR", "", ""}, {cerdo("ESPE_ANIM_ANI"), cerdo("RAZA_MUES_MUE"), cerdo("CATE_ANIM_CAT")})
 
-                     muestras.DataGrid1.CurrentRowIndex = 0
                      Clic(muestras, "Button2")
                      Assert.Empty(Dialogos)
                      Assert.True(muestra.Visible)
