@@ -26,7 +26,7 @@ Public Class BaseOm
 
     ''' <summary>
     ''' Every entry field is reset so values from an earlier sample don't carry over. Any exception
-    ''' is swallowed, and Hide runs last, so a failure leaves this list showing.
+    ''' is shown, and Hide runs last, so a failure leaves this list showing.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Try
@@ -46,7 +46,7 @@ Public Class BaseOm
             OMuestras.CargarEnfermedad()
             Me.Hide()
         Catch pEx As Exception
-
+            MessageBox.Show(pEx.ToString)
         End Try
     End Sub
 

@@ -64,7 +64,7 @@ Public Class Login
         Try
             LabelIDPDA.Text = "PDA: " & Device_ID.ID.ObtenerIDDispositivo().Replace("-", "")
         Catch ex As Exception
-
+            LabelIDPDA.Text = "PDA: "
         End Try
 
         'Carga de sedes del INEI en el combobox

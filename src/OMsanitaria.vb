@@ -57,13 +57,12 @@ Public Class OMsanitaria
 
         ' The insert runs only when no validation message was collected.
         If Validador.Length = 0 Then
+            'CONECCION
+            Dim Conexion As New SqlCeConnection
             Try
 
                 'SQL COMMAND VARIABLE
                 Dim sqlce As SqlCeCommand
-
-                'CONECCION
-                Dim Conexion As New SqlCeConnection
 
                 'DATASET
                 Dim ds As New DataSet
@@ -140,6 +139,7 @@ Public Class OMsanitaria
 
             Catch ex As Exception
                 'MANEJO DE ERRORES
+                Conexion.Close()
                 MessageBox.Show(ex.ToString)
             End Try
 

@@ -221,6 +221,9 @@ Public Class Predios
         Dim comando As New SqlCeCommand
         Dim dataset1 As New DataSet
         Dim dataset2 As New DataSet
+        ' With no farm chosen (an empty grid, or the desktop grid's empty new-row line), Editar
+        ' does nothing.
+        If Me.DataGrid1.CurrentRowIndex < 0 OrElse IsDBNull(Me.DataGrid1.Item(Me.DataGrid1.CurrentRowIndex, 0)) Then Exit Sub
         EditarPredio.TextBoxCodigo.Text = Me.DataGrid1.Item(Me.DataGrid1.CurrentRowIndex, 0)
 
         conexion1.ConnectionString = Login.PDAConeccion
@@ -258,11 +261,12 @@ Public Class Predios
         Try
             ' The name is split at its first space into paternal and maternal surnames, so "PEREZ
             ' GOMEZ LOPEZ" gives "PEREZ" and "GOMEZ LOPEZ". If there is no space, IndexOf returns
-            ' -1 and Substring throws. Both boxes then keep whatever they already held.
+            ' -1 and Substring throws, and the whole name is the paternal surname.
             EditarPredio.TextBoxApaterno.Text = CType(dataset1.Tables(0).Rows(0).Item(15), Object).ToString.Trim.Substring(0, CType(dataset1.Tables(0).Rows(0).Item(15), Object).ToString.Trim.IndexOf(" "))
             EditarPredio.TextBoxAmaterno.Text = CType(dataset1.Tables(0).Rows(0).Item(15), Object).ToString.Trim.Substring(CType(dataset1.Tables(0).Rows(0).Item(15), Object).ToString.Trim.IndexOf(" ") + 1, CType(dataset1.Tables(0).Rows(0).Item(15), Object).ToString.Trim.Length - (CType(dataset1.Tables(0).Rows(0).Item(15), Object).ToString.Trim.IndexOf(" ") + 1))
         Catch ex As Exception
-
+            EditarPredio.TextBoxApaterno.Text = CType(dataset1.Tables(0).Rows(0).Item(15), Object).ToString.Trim
+            EditarPredio.TextBoxAmaterno.Text = ""
         End Try
 
         EditarPredio.TextBoxNombres.Text = CType(dataset1.Tables(0).Rows(0).Item(16), Object).ToString
@@ -316,9 +320,9 @@ Public Class Predios
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        Dim conexion1 As New SqlCeConnection
         Try
             Dim adaptador As New SqlCeDataAdapter
-            Dim conexion1 As New SqlCeConnection
             Dim comando As New SqlCeCommand
             Dim dataset0 As New DataSet
             conexion1.ConnectionString = Login.PDAConeccion
@@ -348,6 +352,7 @@ Public Class Predios
             End If
 
         Catch ex As Exception
+            conexion1.Close()
             MessageBox.Show(ex.ToString)
         End Try
         ' The producer's farm list is reloaded in every case, including cancel, a refused delete

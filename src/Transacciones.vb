@@ -198,9 +198,9 @@ Public Class Transacciones
                 httpReq.Accept = "image/gif, image/x-xbitmap, image/jpeg, image/pjpeg, application/x-shockwave-flash, application/vnd.ms-excel, application/vnd.ms-powerpoint, application/msword, */*"
                 httpReq.ContentType = "application/x-www-form-urlencoded"
                 httpReq.UserAgent = "Mozilla/4.0 (compatible; MSIE 7.0; Windows NT 5.1; .NET CLR 2.0.50727)"
-                httpReq.ContentLength = 49 + ini.Length + 14
 
                 PARAMET = "ini=" & ini & "&sede=" & versicaracteristicasPDA & "&id=" & UltiFaena1.Trim & "&fe=" & UltiFecha.Trim
+                httpReq.ContentLength = PARAMET.Length
 
                 Dim myWriter As New StreamWriter(httpReq.GetRequestStream(), System.Text.Encoding.ASCII)
                 myWriter.Write(PARAMET)
@@ -295,41 +295,47 @@ Public Class Transacciones
 
             If DESCARGAR Then
 
-                Dim SQLpro As String = "SELECT COUNT(*) FROM (SELECT CODI_PROD_PRO, TO_CHAR(FECH_MODI, 'DD/MM/YYYY') AS F1, TIPO_PERS_PRO, APEL_PATE_PRO, APEL_MATE_PRO, NOMB_PROD_PRO, NUME_DOCU_PRO, RAZO_SOCI_PRO, RUC_PROD_PRO, APEL_PATE_PRO AS APEL_PATE_PRO1, APEL_MATE_PRO AS APEL_MATE_PRO1, NOMB_PROD_PRO AS NOMB_PROD_PRO1, NUME_DOCU_PRO AS NUME_DOCU_PRO1, DIRE_PROD_PRO, TELF_PROD_PRO, EMAIL_PROD_PRO, EMAIL_PROD_PRO AS EMAIL_PROD_PRO1, CODI_DEPA_PRO, CODI_PROV_PRO, CODI_DIST_PRO, ROWNUM AS FILA FROM PRODUCTORES_PADRON WHERE CODI_SEDE_SED='" & Login.ComboBoxSede.Text.Substring(0, 3) & "' AND NUME_DOCU_PRO IS NOT NULL AND FECH_MODI >=TO_DATE ('" & ultiFecha & "', 'dd/MM/yyyy' ) ORDER BY FILA) "
-                Dim SQLpre As String = "SELECT COUNT(*) FROM (SELECT DISTINCT PRODUCTORES_PREDIOS.CODI_PROD_PRO, PREDIOS_PADRON.CODI_PRED_PRE, PREDIOS_PADRON.UNID_CATA_PRE, PREDIOS_PADRON.CODI_SEDE_SED, PREDIOS_PADRON.EMPL_RESP_REG, PREDIOS_PADRON.NOMB_PRED_PRE, PREDIOS_PADRON.AREA_PRED_PRE, PREDIOS_PADRON.REFE_PRED_PRE, PREDIOS_PADRON.CODI_DEPA_PRE, PREDIOS_PADRON.CODI_PROV_PRE, PREDIOS_PADRON.CODI_DIST_PRE, PREDIOS_PADRON.LOCA_PRED_PRE, PREDIOS_PADRON.LATI_PRE_PRE, PREDIOS_PADRON.LONG_PRED_PRE, PREDIOS_PADRON.ALTI_PRED_PRE, PREDIOS_PADRON.APEL_PROP_PRE, PREDIOS_PADRON.NOMB_PROP_PRE, PREDIOS_PADRON.TIPO_DOCU_PRO, PREDIOS_PADRON.NUME_DOCU_IDE, PREDIOS_PADRON.DIRE_PROP_PRE, PREDIOS_PADRON.CODI_DEPA_PRO, PREDIOS_PADRON.CODI_PROV_PRO, PREDIOS_PADRON.CODI_DIST_PRO, PREDIOS_PADRON.REFE_PROP_PRE, PREDIOS_PADRON.RUC_PROP_PRE, PREDIOS_PADRON.TELE_PROP_PRE, PREDIOS_PADRON.SINO_NOMB_PRE, PREDIOS_PADRON.NUME_ZONA_HOR, PREDIOS_PADRON.RUC_PRED_PRE, PREDIOS_PADRON.COND_PRED_PRE, PREDIOS_PADRON.USER_CREA, PREDIOS_PADRON.USER_MODI, ROWNUM AS FILA  FROM PREDIOS_PADRON , PRODUCTORES_PREDIOS  WHERE PRODUCTORES_PREDIOS.CODI_PRED_PRE = PREDIOS_PADRON.CODI_PRED_PRE AND  PREDIOS_PADRON.CODI_SEDE_SED='" & Login.ComboBoxSede.Text.Substring(0, 3) & "' AND PREDIOS_PADRON.FECH_MODI >=TO_DATE ('" & ultiFecha & "', 'dd/MM/yyyy' ) ORDER BY FILA) "
-                Dim SQLani As String = "SELECT COUNT(*) FROM (SELECT CODI_PROD_PRO, CODIGO_PREDIO, CODI_PRED_PRE, CODI_ANIM_ANI, CODIGO_TECNICO, TIPO_IDEN_ANI, CARA_ANIM_ANI, COD_PADRE_ANI, COD_MADRE_ANI, TO_CHAR(FECH_NACI_ANI, 'DD/MM/YYYY'), TO_CHAR(FECH_MUER_ANI, 'DD/MM/YYYY'), ESPE_ANIM_ANI, RAZA_ANIM_RAZ, CATE_ANIM_CAT, CODI_SEDE_SED, EMPL_RESP_PER, TO_CHAR(FECH_MODI, 'DD/MM/YYYY'), NOMB_ANIM_ANI, CODI_DEPA_DPT, CODI_PROV_TPR, CODI_DIST_TDI, MOTIVO_INGRESO, '', EDAD_ANO, EDAD_MES, EDAD_SEMANA, EDAD_DIA, '' AS UNO, '2' AS DOS, ROWNUM AS FILA  FROM ANIMALES_PADRON WHERE CODI_SEDE_SED='" & Login.ComboBoxSede.Text.Substring(0, 3) & "' AND  FECH_MODI >=TO_DATE ('" & ultiFecha & "', 'dd/MM/yyyy') ORDER BY FILA) "
+                Try
+                    Dim SQLpro As String = "SELECT COUNT(*) FROM (SELECT CODI_PROD_PRO, TO_CHAR(FECH_MODI, 'DD/MM/YYYY') AS F1, TIPO_PERS_PRO, APEL_PATE_PRO, APEL_MATE_PRO, NOMB_PROD_PRO, NUME_DOCU_PRO, RAZO_SOCI_PRO, RUC_PROD_PRO, APEL_PATE_PRO AS APEL_PATE_PRO1, APEL_MATE_PRO AS APEL_MATE_PRO1, NOMB_PROD_PRO AS NOMB_PROD_PRO1, NUME_DOCU_PRO AS NUME_DOCU_PRO1, DIRE_PROD_PRO, TELF_PROD_PRO, EMAIL_PROD_PRO, EMAIL_PROD_PRO AS EMAIL_PROD_PRO1, CODI_DEPA_PRO, CODI_PROV_PRO, CODI_DIST_PRO, ROWNUM AS FILA FROM PRODUCTORES_PADRON WHERE CODI_SEDE_SED='" & Login.ComboBoxSede.Text.Substring(0, 3) & "' AND NUME_DOCU_PRO IS NOT NULL AND FECH_MODI >=TO_DATE ('" & ultiFecha & "', 'dd/MM/yyyy' ) ORDER BY FILA) "
+                    Dim SQLpre As String = "SELECT COUNT(*) FROM (SELECT DISTINCT PRODUCTORES_PREDIOS.CODI_PROD_PRO, PREDIOS_PADRON.CODI_PRED_PRE, PREDIOS_PADRON.UNID_CATA_PRE, PREDIOS_PADRON.CODI_SEDE_SED, PREDIOS_PADRON.EMPL_RESP_REG, PREDIOS_PADRON.NOMB_PRED_PRE, PREDIOS_PADRON.AREA_PRED_PRE, PREDIOS_PADRON.REFE_PRED_PRE, PREDIOS_PADRON.CODI_DEPA_PRE, PREDIOS_PADRON.CODI_PROV_PRE, PREDIOS_PADRON.CODI_DIST_PRE, PREDIOS_PADRON.LOCA_PRED_PRE, PREDIOS_PADRON.LATI_PRE_PRE, PREDIOS_PADRON.LONG_PRED_PRE, PREDIOS_PADRON.ALTI_PRED_PRE, PREDIOS_PADRON.APEL_PROP_PRE, PREDIOS_PADRON.NOMB_PROP_PRE, PREDIOS_PADRON.TIPO_DOCU_PRO, PREDIOS_PADRON.NUME_DOCU_IDE, PREDIOS_PADRON.DIRE_PROP_PRE, PREDIOS_PADRON.CODI_DEPA_PRO, PREDIOS_PADRON.CODI_PROV_PRO, PREDIOS_PADRON.CODI_DIST_PRO, PREDIOS_PADRON.REFE_PROP_PRE, PREDIOS_PADRON.RUC_PROP_PRE, PREDIOS_PADRON.TELE_PROP_PRE, PREDIOS_PADRON.SINO_NOMB_PRE, PREDIOS_PADRON.NUME_ZONA_HOR, PREDIOS_PADRON.RUC_PRED_PRE, PREDIOS_PADRON.COND_PRED_PRE, PREDIOS_PADRON.USER_CREA, PREDIOS_PADRON.USER_MODI, ROWNUM AS FILA  FROM PREDIOS_PADRON , PRODUCTORES_PREDIOS  WHERE PRODUCTORES_PREDIOS.CODI_PRED_PRE = PREDIOS_PADRON.CODI_PRED_PRE AND  PREDIOS_PADRON.CODI_SEDE_SED='" & Login.ComboBoxSede.Text.Substring(0, 3) & "' AND PREDIOS_PADRON.FECH_MODI >=TO_DATE ('" & ultiFecha & "', 'dd/MM/yyyy' ) ORDER BY FILA) "
+                    Dim SQLani As String = "SELECT COUNT(*) FROM (SELECT CODI_PROD_PRO, CODIGO_PREDIO, CODI_PRED_PRE, CODI_ANIM_ANI, CODIGO_TECNICO, TIPO_IDEN_ANI, CARA_ANIM_ANI, COD_PADRE_ANI, COD_MADRE_ANI, TO_CHAR(FECH_NACI_ANI, 'DD/MM/YYYY'), TO_CHAR(FECH_MUER_ANI, 'DD/MM/YYYY'), ESPE_ANIM_ANI, RAZA_ANIM_RAZ, CATE_ANIM_CAT, CODI_SEDE_SED, EMPL_RESP_PER, TO_CHAR(FECH_MODI, 'DD/MM/YYYY'), NOMB_ANIM_ANI, CODI_DEPA_DPT, CODI_PROV_TPR, CODI_DIST_TDI, MOTIVO_INGRESO, '', EDAD_ANO, EDAD_MES, EDAD_SEMANA, EDAD_DIA, '' AS UNO, '2' AS DOS, ROWNUM AS FILA  FROM ANIMALES_PADRON WHERE CODI_SEDE_SED='" & Login.ComboBoxSede.Text.Substring(0, 3) & "' AND  FECH_MODI >=TO_DATE ('" & ultiFecha & "', 'dd/MM/yyyy') ORDER BY FILA) "
 
-                Dim path As String = url & "sadescargasSQL.jsp"
-                Dim ini As String = "s=002&i=xxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxx&f=" & ultiFecha & "&SQLpro=" & SQLpro & "&SQLpre=" & SQLpre & "&SQLani=" & SQLani
+                    Dim path As String = url & "sadescargasSQL.jsp"
+                    Dim ini As String = "s=002&i=xxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxx&f=" & ultiFecha & "&SQLpro=" & SQLpro & "&SQLpre=" & SQLpre & "&SQLani=" & SQLani
 
-                Dim requ As System.Net.HttpWebRequest
-                Dim respq As System.Net.HttpWebResponse
-                requ = CType(WebRequest.Create(path), HttpWebRequest)
-                requ.Timeout = 50000000
-                Dim myWriter As StreamWriter
-                Dim parameters As String
-                requ.Method = "POST"
-                requ.Accept = "image/gif, image/x-xbitmap, image/jpeg, image/pjpeg, application/x-shockwave-flash, application/vnd.ms-excel, application/vnd.ms-powerpoint, application/msword, */*"
-                requ.ContentType = "application/x-www-form-urlencoded"
-                requ.UserAgent = "Mozilla/4.0 (compatible; MSIE 7.0; Windows NT 5.1; .NET CLR 2.0.50727)"
-                requ.ContentLength = ini.Length
-                parameters = ini
-                myWriter = New StreamWriter(requ.GetRequestStream(), System.Text.Encoding.Default)
-                myWriter.Write(parameters)
-                myWriter.Close()
-                respq = CType(requ.GetResponse(), HttpWebResponse)
-                Dim reader As StreamReader = New StreamReader(respq.GetResponseStream(), System.Text.Encoding.Default)
-                mensaje = reader.ReadToEnd()
-                reader.Close()
-                respq.Close()
+                    Dim requ As System.Net.HttpWebRequest
+                    Dim respq As System.Net.HttpWebResponse
+                    requ = CType(WebRequest.Create(path), HttpWebRequest)
+                    requ.Timeout = 50000000
+                    Dim myWriter As StreamWriter
+                    Dim parameters As String
+                    requ.Method = "POST"
+                    requ.Accept = "image/gif, image/x-xbitmap, image/jpeg, image/pjpeg, application/x-shockwave-flash, application/vnd.ms-excel, application/vnd.ms-powerpoint, application/msword, */*"
+                    requ.ContentType = "application/x-www-form-urlencoded"
+                    requ.UserAgent = "Mozilla/4.0 (compatible; MSIE 7.0; Windows NT 5.1; .NET CLR 2.0.50727)"
+                    requ.ContentLength = ini.Length
+                    parameters = ini
+                    myWriter = New StreamWriter(requ.GetRequestStream(), System.Text.Encoding.Default)
+                    myWriter.Write(parameters)
+                    myWriter.Close()
+                    respq = CType(requ.GetResponse(), HttpWebResponse)
+                    Dim reader As StreamReader = New StreamReader(respq.GetResponseStream(), System.Text.Encoding.Default)
+                    mensaje = reader.ReadToEnd()
+                    reader.Close()
+                    respq.Close()
 
-                Dim dats() As String = mensaje.Split("|")
-                ProgressBarPro.Maximum = Val(dats(2).Replace("][2]", "").Replace("[", "")) \ 1000 + 1
-                ProgressBarPre.Maximum = Val(dats(4).Replace("][2]", "").Replace("[", "")) \ 1000 + 1
+                    Dim dats() As String = mensaje.Split("|")
+                    ProgressBarPro.Maximum = Val(dats(2).Replace("][2]", "").Replace("[", "")) \ 1000 + 1
+                    ProgressBarPre.Maximum = Val(dats(4).Replace("][2]", "").Replace("[", "")) \ 1000 + 1
 
-                ProgressBarAni.Maximum = Val(dats(6).Replace("][][2]", "").Replace("[", "")) \ 1000 + 1
+                    ProgressBarAni.Maximum = Val(dats(6).Replace("][][2]", "").Replace("[", "")) \ 1000 + 1
 
-                DESCARGAR = False
+                    DESCARGAR = False
+                Catch ex As Exception
+                    MessageBox.Show("Error 006", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+                    respuesta = "Error 006" + vbCrLf + ex.ToString
+                    termProd = 1
+                End Try
             Else
                 Try
                     Dim SQLpro As String = "SELECT * FROM (SELECT CODI_PROD_PRO, TO_CHAR(FECH_MODI, 'DD/MM/YYYY') AS F1, TIPO_PERS_PRO, APEL_PATE_PRO, APEL_MATE_PRO, NOMB_PROD_PRO, NUME_DOCU_PRO, RAZO_SOCI_PRO, RUC_PROD_PRO, APEL_PATE_PRO AS APEL_PATE_PRO1, APEL_MATE_PRO AS APEL_MATE_PRO1, NOMB_PROD_PRO AS NOMB_PROD_PRO1, NUME_DOCU_PRO AS NUME_DOCU_PRO1, DIRE_PROD_PRO, TELF_PROD_PRO, EMAIL_PROD_PRO, EMAIL_PROD_PRO AS EMAIL_PROD_PRO1, CODI_DEPA_PRO, CODI_PROV_PRO, CODI_DIST_PRO, ROWNUM AS FILA FROM PRODUCTORES_PADRON WHERE CODI_SEDE_SED='" & Login.ComboBoxSede.Text.Substring(0, 3) & "' AND NUME_DOCU_PRO IS NOT NULL AND FECH_MODI >=TO_DATE ('" & ultiFecha & "', 'dd/MM/yyyy' ) ORDER BY FILA) WHERE FILA>" & inicio.ToString & " AND FILA<=" & fin.ToString
@@ -443,6 +449,7 @@ Public Class Transacciones
                         Catch ex1 As Exception
                         End Try
                         MessageBox.Show(ex.ToString)
+                        termProd = 1
                     End Try
 
                 End If
@@ -673,7 +680,7 @@ Public Class Transacciones
                 cant = cant + cant
 
             Catch ex As Exception
-
+                respuesta = respuesta & "* " & ex.Message & ": " & cadena & vbCrLf
             End Try
             registros(i) = ""
         Next
@@ -850,7 +857,7 @@ Public Class Transacciones
                 cant = cant + cant
 
             Catch ex As Exception
-
+                respuesta = respuesta & "* " & ex.Message & ": " & cadena & vbCrLf
             End Try
 
         Next
@@ -983,7 +990,7 @@ Public Class Transacciones
                 
                 myCommand.Parameters("@Param1").Value = dat(0).Trim 'CODI_PROD_PRO
                 myCommand.Parameters("@Param2").Value = dat(1).Trim 'CODIGO_PREDIO
-                myCommand.Parameters("@Param3").Value = dat(1).Trim 'CODI_PRED_PRE
+                myCommand.Parameters("@Param3").Value = dat(2).Trim 'CODI_PRED_PRE
                 myCommand.Parameters("@Param4").Value = dat(3).Trim 'CODI_ANIM_ANI
                 myCommand.Parameters("@Param5").Value = dat(4).Trim.Replace(" ", "") 'CODIGO_TECNICO
                 myCommand.Parameters("@Param6").Value = dat(5).Trim 'TIPO_IDEN_ANI
@@ -1028,7 +1035,7 @@ Public Class Transacciones
                 cant = cant + cant
 
             Catch ex As Exception
-
+                respuesta = respuesta & "* " & ex.Message & ": " & cadena & vbCrLf
             End Try
 
         Next
@@ -1631,6 +1638,7 @@ Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArg
                 myCommand.ExecuteNonQuery()
 
                 connection.Close()
+                MessageBox.Show("borrado...")
             Catch ex As Exception
                 Try
                     connection.Close()
@@ -1639,7 +1647,6 @@ Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArg
                 MessageBox.Show("ERROR AL ELIMINAR LOS REGISTROS")
             End Try
 
-            MessageBox.Show("borrado...")
         Else
             MessageBox.Show("NO se eliminaron registros...")
         End If
@@ -1729,7 +1736,7 @@ Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArg
         ProgressBarEnviar.Maximum = dats.Tables(0).Rows.Count
 
         For cantReg = 0 To dats.Tables(0).Rows.Count - 1
-
+            valor = True
             Try
 
                 command.Parameters.Clear()
@@ -1797,9 +1804,9 @@ Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArg
                     httpReq.Accept = "image/gif, image/x-xbitmap, image/jpeg, image/pjpeg, application/x-shockwave-flash, application/vnd.ms-excel, application/vnd.ms-powerpoint, application/msword, */*"
                     httpReq.ContentType = "application/x-www-form-urlencoded"
                     httpReq.UserAgent = "Mozilla/4.0 (compatible; MSIE 7.0; Windows NT 5.1; .NET CLR 2.0.50727)"
-                    httpReq.ContentLength = 49 + ini.Length + 14
 
                     PARAMET = "ini=" & ini & "&sede=" & sede & "&id=" & UltiFaena1.Trim & "&fe=" & UltiFecha.Trim
+                    httpReq.ContentLength = PARAMET.Length
 
                     Dim myWriter As New StreamWriter(httpReq.GetRequestStream(), System.Text.Encoding.ASCII)
                     myWriter.Write(PARAMET)

@@ -34,6 +34,7 @@ Public Class Traza
             Trazabilidad.TextBoxEdia.Text = ""
             Trazabilidad.ComboBoxEspecie.SelectedIndex = -1
             Trazabilidad.DateTimePicker1.Value = Date.Now
+            Trazabilidad.DateTimePickerFid.Value = Date.Now
             ' A new record takes the producer code, name and predio shown on this form.
             Trazabilidad.TextBoxCodigo.Text = TextBoxCodPro.Text
             Trazabilidad.TextBoxProductor.Text = TextBoxNomPro.Text
@@ -113,10 +114,11 @@ Public Class Traza
             Trazabilidad.ButtonVer.Text = dataset1.Tables(0).Rows(0).Item(39)
             Trazabilidad.ButtonVer.Text = dataset1.Tables(0).Rows(0).Item(39)
             Dim i As Integer
+            Trazabilidad.ComboBoxTipo.SelectedIndex = -1
             For i = 0 To Trazabilidad.ComboBoxTipo.Items.Count - 1
                 ' Tipo matches on the item's start, while Especie, Raza and Categoria match on the
-                ' item's end. Setting i to Count stops the loop at the first match. With no match,
-                ' the previous selection stays.
+                ' item's end, Raza and Categoria on the space before the code too. Setting i to Count
+                ' stops the loop at the first match. With no match, nothing is selected.
                 If Trazabilidad.ComboBoxTipo.Items(i).ToString.StartsWith(dataset1.Tables(0).Rows(0).Item(4)) Then
                     Trazabilidad.ComboBoxTipo.SelectedIndex = i
                     i = Trazabilidad.ComboBoxTipo.Items.Count
@@ -126,6 +128,8 @@ Public Class Traza
             Trazabilidad.TextBoxEano.Text = ""
             Trazabilidad.TextBoxEmes.Text = ""
             Trazabilidad.TextBoxEdia.Text = ""
+            ' Clearing Especie also empties the Raza and Categoria lists.
+            Trazabilidad.ComboBoxEspecie.SelectedIndex = -1
             For i = 0 To Trazabilidad.ComboBoxEspecie.Items.Count - 1
                 If Trazabilidad.ComboBoxEspecie.Items(i).ToString.EndsWith(dataset1.Tables(0).Rows(0).Item(9).ToString.Trim) Then
                     Trazabilidad.ComboBoxEspecie.SelectedIndex = i
@@ -134,13 +138,13 @@ Public Class Traza
             Next
 
             For i = 0 To Trazabilidad.ComboBoxRaza.Items.Count - 1
-                If Trazabilidad.ComboBoxRaza.Items(i).ToString.EndsWith(dataset1.Tables(0).Rows(0).Item(10).ToString.Trim) Then
+                If Trazabilidad.ComboBoxRaza.Items(i).ToString.EndsWith(" " & dataset1.Tables(0).Rows(0).Item(10).ToString.Trim) Then
                     Trazabilidad.ComboBoxRaza.SelectedIndex = i
                     i = Trazabilidad.ComboBoxRaza.Items.Count
                 End If
             Next
             For i = 0 To Trazabilidad.ComboBoxCategoria.Items.Count - 1
-                If Trazabilidad.ComboBoxCategoria.Items(i).ToString.EndsWith(dataset1.Tables(0).Rows(0).Item(11).ToString.Trim) Then
+                If Trazabilidad.ComboBoxCategoria.Items(i).ToString.EndsWith(" " & dataset1.Tables(0).Rows(0).Item(11).ToString.Trim) Then
                     Trazabilidad.ComboBoxCategoria.SelectedIndex = i
                     i = Trazabilidad.ComboBoxCategoria.Items.Count
                 End If
@@ -157,9 +161,9 @@ Public Class Traza
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        Dim conector As New SqlServerCe.SqlCeConnection
         Try
             Dim adaptador As New SqlServerCe.SqlCeDataAdapter
-            Dim conector As New SqlServerCe.SqlCeConnection
             Dim Comando As New SqlServerCe.SqlCeCommand
             Dim dataset1 As New DataSet
             conector.ConnectionString = Login.PDAConeccion
@@ -176,6 +180,7 @@ Public Class Traza
                 conector.Close()
             End If
         Catch ex As Exception
+            conector.Close()
             MessageBox.Show(ex.ToString)
         End Try
         ' This runs whether the delete succeeded, was cancelled or failed.

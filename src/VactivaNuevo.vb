@@ -273,6 +273,7 @@ Public Class VactivaNuevo
         If text.Length = 0 Then
 
             Dim conection As SqlCeConnection
+            Dim transaccion As SqlCeTransaction
             Dim comand As SqlCeCommand
             Dim comand2 As SqlCeCommand
             Dim param2 As SqlCeParameter
@@ -419,6 +420,9 @@ Public Class VactivaNuevo
                 End If
 
                 conection.Open()
+                ' The ficha and its tests are saved together or not at all.
+                transaccion = conection.BeginTransaction()
+                comand.Transaction = transaccion
                 ' Parameters are all added and the connection opened before Prepare. Values are
                 ' assigned afterwards.
                 comand.Prepare()
@@ -466,7 +470,6 @@ Public Class VactivaNuevo
                 comand.Parameters("@Param27").Value = Val(TextBoxOTR.Text)
 
                 comand.ExecuteNonQuery()
-                conection.Close()
 
                 Dim y As Integer
                 ' One insert runs per grid row, all keyed by the same visit, producer and predio
@@ -507,7 +510,7 @@ Public Class VactivaNuevo
                     param2 = New SqlCeParameter("@Param9", SqlDbType.NVarChar)
                     comand2.Parameters.Add(param2)
 
-                    conection.Open()
+                    comand2.Transaction = transaccion
                     comand2.Prepare()
                     comand2.Parameters("@Param1").Value = TextBoxVigilancia.Text
                     ' The grid columns are read by position: 1 is the disease name, 2 the test
@@ -524,9 +527,10 @@ Public Class VactivaNuevo
                     comand2.Parameters("@Param8").Value = VigilanciaBase.TextBoxCodPro.Text
                     comand2.Parameters("@Param9").Value = TextBoxPredio.Text.Substring(0, 10)
                     comand2.ExecuteNonQuery()
-                    conection.Close()
 
                 Next
+                transaccion.Commit()
+                conection.Close()
 
                 ' Reached only after the header and every test row have been inserted without an
                 ' exception.
@@ -534,6 +538,8 @@ Public Class VactivaNuevo
                 Me.Hide()
 
             Catch ex As Exception
+                ' Closing without Commit drops the ficha and any test already inserted.
+                conection.Close()
                 MessageBox.Show(ex.ToString)
             End Try
 

@@ -23,7 +23,7 @@ Public Class VamuestrasBase
 
     ''' <summary>
     ''' Nuevo loads the sample types for the program and resets every entry field before showing the
-    ''' entry form. Any error is swallowed, so the screen simply stays put.
+    ''' entry form. Any error is shown, and the screen stays put.
     ''' </summary>
     Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Try
@@ -51,8 +51,8 @@ Public Class VamuestrasBase
 
             For i As Integer = 0 To ds.Tables(0).Rows.Count - 1
                 ' The sample code goes at the end of each item after a run of spaces, which keeps
-                ' it apart from the name. The edit path finds the stored sample by matching that
-                ' ending with EndsWith.
+                ' it apart from the name. The edit path finds the stored sample by matching a
+                ' space and that code with EndsWith.
                 Vamuestras.ComboBoxTipoMuestra.Items.Add(ds.Tables(0).Rows(i).Item(0).ToString.Trim & "                                                                                      " & ds.Tables(0).Rows(i).Item(1).ToString.Trim)
             Next
             Vamuestras.TextBoxPredio.Text = Me.TextBoxPredio.Text
@@ -79,7 +79,7 @@ Public Class VamuestrasBase
             Me.Hide()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.ToString)
         End Try
     End Sub
 
@@ -137,6 +137,8 @@ Public Class VamuestrasBase
             Vamuestras.TextBoxPredio.Text = Me.TextBoxPredio.Text
             Vamuestras.TextBoxVigilancia.Text = Me.TextBoxVigilancia.Text
 
+            ' Clearing Especie also empties the Raza and Categoria lists.
+            Vamuestras.ComboBoxEspecie.SelectedIndex = -1
             For i As Integer = 0 To Vamuestras.ComboBoxEspecie.Items.Count - 1
                 ' The Item numbers are column positions from SELECT *, so they depend on the
                 ' table's column order. If no sample row matches, Rows(0) throws and the catch
@@ -163,7 +165,7 @@ Public Class VamuestrasBase
 
 
             For i As Integer = 0 To Vamuestras.ComboBoxTipoMuestra.Items.Count - 1
-                If (Vamuestras.ComboBoxTipoMuestra.Items(i).ToString.EndsWith(ds.Tables(0).Rows(0).Item(5))) Then
+                If (Vamuestras.ComboBoxTipoMuestra.Items(i).ToString.EndsWith(" " & ds.Tables(0).Rows(0).Item(5))) Then
                     Vamuestras.ComboBoxTipoMuestra.SelectedIndex = i
                     i = Vamuestras.ComboBoxTipoMuestra.Items.Count
 
@@ -190,7 +192,7 @@ Public Class VamuestrasBase
             ' This runs after Especie has been selected, so it searches whatever Raza list that
             ' selection left.
             For i As Integer = 0 To Vamuestras.ComboBoxRaza.Items.Count - 1
-                If (Vamuestras.ComboBoxRaza.Items(i).ToString.EndsWith(ds.Tables(0).Rows(0).Item(9))) Then
+                If (Vamuestras.ComboBoxRaza.Items(i).ToString.EndsWith(" " & ds.Tables(0).Rows(0).Item(9))) Then
                     Vamuestras.ComboBoxRaza.SelectedIndex = i
                     i = Vamuestras.ComboBoxRaza.Items.Count
 
@@ -208,7 +210,7 @@ Public Class VamuestrasBase
             Next
 
             For i As Integer = 0 To Vamuestras.ComboBoxCategoria.Items.Count - 1
-                If (Vamuestras.ComboBoxCategoria.Items(i).ToString.EndsWith(ds.Tables(0).Rows(0).Item(10))) Then
+                If (Vamuestras.ComboBoxCategoria.Items(i).ToString.EndsWith(" " & ds.Tables(0).Rows(0).Item(10))) Then
                     Vamuestras.ComboBoxCategoria.SelectedIndex = i
                     i = Vamuestras.ComboBoxCategoria.Items.Count
 
@@ -217,8 +219,9 @@ Public Class VamuestrasBase
             Next
             Vamuestras.TextBoxCantidad.Text = ds.Tables(0).Rows(0).Item(11)
 
+            Vamuestras.ComboBoxProcedencia.SelectedIndex = -1
             For i As Integer = 0 To Vamuestras.ComboBoxProcedencia.Items.Count - 1
-                If (Vamuestras.ComboBoxProcedencia.Items(i).ToString.EndsWith(ds.Tables(0).Rows(0).Item(19))) Then
+                If (Vamuestras.ComboBoxProcedencia.Items(i).ToString.EndsWith(" " & ds.Tables(0).Rows(0).Item(19))) Then
                     Vamuestras.ComboBoxProcedencia.SelectedIndex = i
                     i = Vamuestras.ComboBoxProcedencia.Items.Count
 

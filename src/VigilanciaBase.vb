@@ -68,7 +68,7 @@ Public Class VigilanciaBase
             Me.Hide()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.ToString)
 
         End Try
     End Sub
@@ -106,8 +106,8 @@ Public Class VigilanciaBase
             da.Fill(ds)
 
             ' A combo item is picked when its text ends with the stored code. Setting RAE to Count
-            ' ends the loop after the first match. If nothing matches, the combo keeps whatever
-            ' selection it already had.
+            ' ends the loop after the first match. If nothing matches, nothing is selected.
+            VactivaNuevo.ComboBoxMotivo.SelectedIndex = -1
             For RAE = 0 To VactivaNuevo.ComboBoxMotivo.Items.Count - 1
                 If VactivaNuevo.ComboBoxMotivo.Items(RAE).ToString.EndsWith(ds.Tables(0).Rows(0).Item(20)) Then
                     VactivaNuevo.ComboBoxMotivo.SelectedIndex = RAE
@@ -115,6 +115,7 @@ Public Class VigilanciaBase
                 End If
             Next
 
+            VactivaNuevo.ComboBoxCrianza.SelectedIndex = -1
             For RAE = 0 To VactivaNuevo.ComboBoxCrianza.Items.Count - 1
                 If VactivaNuevo.ComboBoxCrianza.Items(RAE).ToString.EndsWith(ds.Tables(0).Rows(0).Item(21)) Then
                     VactivaNuevo.ComboBoxCrianza.SelectedIndex = RAE
@@ -122,6 +123,7 @@ Public Class VigilanciaBase
                 End If
             Next
 
+            VactivaNuevo.ComboBoxExplotacion.SelectedIndex = -1
             For RAE = 0 To VactivaNuevo.ComboBoxExplotacion.Items.Count - 1
                 If VactivaNuevo.ComboBoxExplotacion.Items(RAE).ToString.EndsWith(ds.Tables(0).Rows(0).Item(18)) Then
                     VactivaNuevo.ComboBoxExplotacion.SelectedIndex = RAE
@@ -133,7 +135,7 @@ Public Class VigilanciaBase
             VactivaNuevo.TextBoxPredio.Text = TextBoxPredio.Text
             VactivaNuevo.TextBoxVigilancia.Text = ds.Tables(0).Rows(0).Item(0)
             ' If the record row is missing or this date is null, an exception is thrown here. The
-            ' empty catch then leaves this form open and VactivaNuevo unshown.
+            ' catch then shows it, leaving this form open and VactivaNuevo unshown.
             VactivaNuevo.DateTimePicker1.Value = ds.Tables(0).Rows(0).Item(22)
             ' The technification flag is stored as "S", while the four sub-flags are stored as
             ' "1".
@@ -172,17 +174,17 @@ Public Class VigilanciaBase
             VactivaNuevo.Show()
             Me.Hide()
         Catch ex As Exception
-
+            MessageBox.Show(ex.ToString)
         End Try
 
 
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        Dim con1 As SqlCeConnection = New SqlCeConnection
         Try
             Dim da As SqlCeDataAdapter = New SqlCeDataAdapter
             Dim com As SqlCeCommand = New SqlCeCommand
-            Dim con1 As SqlCeConnection = New SqlCeConnection
             Dim ds As DataSet = New DataSet
 
 
@@ -204,7 +206,8 @@ Public Class VigilanciaBase
             End If
 
         Catch ex As Exception
-
+            con1.Close()
+            MessageBox.Show(ex.ToString)
         End Try
 
         ' This runs whether the delete was confirmed, cancelled or failed, so the list is always

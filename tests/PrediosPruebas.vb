@@ -42,6 +42,8 @@ Public Class PrediosPruebas
                      Assert.Equal("0280000002", Formas.Predios.TextBoxCodPro.Text)
                      Assert.Equal("QUISPE MAMANI ROSA", Formas.Predios.TextBoxNomPro.Text)
                      Assert.Equal(0, Filas(Formas.Predios.DataGrid1).Rows.Count)
+                     Clic(Formas.Predios, "Button2")
+                     Assert.True(Formas.Predios.Visible)
 
                      Formas.Predios.MenuItem2.PerformClick()
                      Assert.True(productores.Visible)
@@ -131,6 +133,19 @@ Public Class PrediosPruebas
                                    predio("CODI_PROV_PRO"), predio("CODI_DIST_PRO"), predio("SINO_NOMB_PRE"), predio("NUME_DOCU_IDE"), predio("PDA").ToString})
                      Assert.Equal(2, Consulta("SELECT * FROM PREDIOS_PADRON").Rows.Count)
                      Assert.Equal("FUNDO SAN JOSE II", Formas.Predios.DataGrid1.Item(0, 1))
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Editar_un_propietario_de_un_solo_apellido_no_muestra_los_del_predio_anterior()
+        Ejecutar(Sub()
+                     Ejecuta("UPDATE PREDIOS_PADRON SET APEL_PROP_PRE='QUISPE' WHERE CODI_PRED_PRE='0280000102'")
+                     AbrirPredios("Trazabilidad")
+                     Clic(Formas.Predios, "Button2")
+                     Formas.EditarPredio.MenuItem2.PerformClick()
+                     Formas.Predios.DataGrid1.CurrentRowIndex = 1
+                     Clic(Formas.Predios, "Button2")
+                     Assert.Equal({"0280000102", "QUISPE", ""}, {Formas.EditarPredio.TextBoxCodPre.Text, Formas.EditarPredio.TextBoxApaterno.Text, Formas.EditarPredio.TextBoxAmaterno.Text})
                  End Sub)
     End Sub
 

@@ -67,10 +67,47 @@ Public Class TransaccionesPruebas
                      Assert.Equal(0, Consulta("SELECT * FROM ANIMALES_PADRON WHERE PDA<>2 OR FECH_NACI_ANI IS NULL").Rows.Count)
                      Assert.Equal(Date.Today, CDate(Consulta("SELECT FHECHA_UP FROM CONTROL1").Rows(0)(0)).Date)
                      Assert.Equal({1, 1, 1}, {t.ProgressBarPro.Value, t.ProgressBarPre.Value, t.ProgressBarAni.Value})
+                     Assert.Equal("0280000104", Consulta("SELECT CODI_PRED_PRE FROM ANIMALES_PADRON WHERE CODI_ANIM_ANI='0280001005'").Rows(0)(0))
                      Assert.Contains("* Tabla PRODUCTORES actualizada correctamente.", File.ReadAllText(Archivos("log_*.txt").Single))
 
                      Clic(t, "Button4")
                      Assert.Equal({3, 4, 5}, {Contar("PRODUCTORES_PADRON"), Contar("PREDIOS_PADRON"), Contar("ANIMALES_PADRON")})
+                 End Sub, semilla:=False)
+    End Sub
+
+    <Fact>
+    Public Sub Descargar_sin_servidor_muestra_el_error()
+        Ejecutar(Sub()
+                     Conectar()
+                     servidor.Close()
+                     Clic(Formas.Transacciones, "Button4")
+                     Assert.Equal("Error 006", Dialogos(1))
+                     Assert.StartsWith("Error 006", File.ReadAllText(Archivos("log_*.txt").Single))
+                 End Sub, semilla:=False)
+    End Sub
+
+    <Fact>
+    Public Sub Descargar_con_una_pagina_incompleta_muestra_el_error_y_no_la_pide_otra_vez()
+        Ejecutar(Sub()
+                     Conectar()
+                     servidor.Close()
+                     Dim incompleto As New HttpListener
+                     incompleto.Prefixes.Add(System.Configuration.ConfigurationManager.AppSettings("ServidorPDA"))
+                     incompleto.Start()
+                     Dim hilo As New Threading.Thread(Sub()
+                                                          For Each texto As String In {"OK|PRODUCTORES|[1]|PREDIOS|[0]|ANIMALES|[0]|", "OK|PRODUCTORES|"}
+                                                              Dim contexto As HttpListenerContext = incompleto.GetContext()
+                                                              Dim bytes() As Byte = Text.Encoding.ASCII.GetBytes(texto)
+                                                              contexto.Response.OutputStream.Write(bytes, 0, bytes.Length)
+                                                              contexto.Response.Close()
+                                                          Next
+                                                          incompleto.Close()
+                                                      End Sub)
+                     hilo.Start()
+                     Clic(Formas.Transacciones, "Button4")
+                     hilo.Join()
+                     Assert.Equal(2, Dialogos.Count)
+                     Assert.StartsWith("System.IndexOutOfRangeException", Dialogos(1))
                  End Sub, semilla:=False)
     End Sub
 
@@ -123,6 +160,17 @@ Public Class TransaccionesPruebas
                      Assert.Contains("}0280000001}9000000001}FUNDO NUEVO}RURAL}", recibido)
                      Esperar(1200)
                      Assert.Contains("tab_vigactiva_ic: 1 registros recibidos", Formas.Transacciones.TextBox1.Text)
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Enviar_sin_fecha_de_la_ultima_descarga_tambien_manda()
+        Ejecutar(Sub()
+                     Ejecuta("DELETE FROM CONTROL1")
+                     Conectar()
+                     Clic(Formas.Transacciones, "Button2")
+                     Assert.Single(Dialogos)
+                     Assert.Contains("tab_predios: 0 registros recibidos", File.ReadAllText(Archivos("log_*.txt").Single))
                  End Sub)
     End Sub
 

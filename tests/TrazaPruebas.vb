@@ -93,6 +93,24 @@ Public Class TrazaPruebas
                      Assert.Equal(1, filas.Rows.Count)
                      Assert.Equal({"MANCHA NEGRA", "1", "13"}, {filas.Rows(0)(0), filas.Rows(0)(1).ToString, filas.Rows(0)(2)})
                      Assert.Equal(New Date(2014, 3, 1), CDate(filas.Rows(0)(3)).Date)
+
+                     Clic(Formas.Traza, "Button1")
+                     Assert.Equal(Date.Today, animal.DateTimePickerFid.Value.Date)
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Editar_un_animal_sin_raza_ni_categoria_no_elige_ninguna()
+        Ejecutar(Sub()
+                     Ejecuta("INSERT INTO ANIMALES_PADRON SELECT * FROM ANIMALES_PADRON")
+                     Ejecuta("UPDATE ANIMALES_PADRON SET CODI_ANIM_ANI='9000000001', CODIGO_TECNICO='PE000999', RAZA_ANIM_RAZ='', CATE_ANIM_CAT='', PDA=1 WHERE rowid=2")
+                     AbrirTraza()
+                     Clic(Formas.Traza, "Button2")
+                     Formas.Trazabilidad.MenuItem2.PerformClick()
+                     Formas.Traza.DataGrid1.CurrentRowIndex = 1
+                     Clic(Formas.Traza, "Button2")
+                     Dim animal As SAnimal.Trazabilidad = Formas.Trazabilidad
+                     Assert.Equal({"9000000001", "BOV", "", ""}, {animal.TextBoxTraza.Text, Codigo(animal.ComboBoxEspecie.Text), animal.ComboBoxRaza.Text, animal.ComboBoxCategoria.Text})
                  End Sub)
     End Sub
 

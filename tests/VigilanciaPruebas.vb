@@ -193,6 +193,25 @@ Public Class VigilanciaPruebas
                      Assert.Equal({"ARE - ARETE", "A - AÑOS", "H - HEMBRA", "PE000101", "3", "2"}, {muestra.ComboBoxTipoIden.Text, muestra.ComboBoxTiempo.Text, muestra.ComboBoxSexo.Text,
                                    muestra.TextBoxRoia.Text, muestra.TextBoxEdad.Text, muestra.TextBoxCantidad.Text})
                      Assert.Equal({"ROSA DE BENGALA"}, Filas(muestra.DataGrid1).Rows.Cast(Of DataRow).Select(Function(f) f("Prueba").ToString))
+
+                     Ejecuta("INSERT INTO PROGRAMA_ENFERMEDAD_MUESTRA VALUES ('3', '11', 'HECES')")
+                     Ejecuta("INSERT INTO PROGRAMA_ENFERMEDAD_MUESTRA VALUES ('3', '1', 'SECRECION')")
+                     Ejecuta("UPDATE VIGILANCIA_ACTIVA_MUESTRAS SET TIPO_MUES_MUE='1', RAZA_MUES_MUE='' WHERE CODI_MUES_ANT='1'")
+                     muestra.MenuItem2.PerformClick()
+                     Clic(muestras, "Button2")
+                     Assert.Equal({"1", ""}, {Codigo(muestra.ComboBoxTipoMuestra.Text), muestra.ComboBoxRaza.Text})
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Grabar_no_deja_la_ficha_sin_sus_pruebas()
+        Ejecutar(Sub()
+                     AbrirVigilancia()
+                     Ejecuta("DROP TABLE VIGILANCIA_ACTIVA_PRUEBAS")
+                     NuevaFicha()
+                     Assert.Single(Dialogos)
+                     Assert.True(Formas.VactivaNuevo.Visible)
+                     Assert.Equal(0, Consulta("SELECT * FROM VIGILANCIA_ACTIVA WHERE PDA=1").Rows.Count)
                  End Sub)
     End Sub
 

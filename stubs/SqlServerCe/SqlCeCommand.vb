@@ -5,6 +5,7 @@ Imports Mono.Data.Sqlite
 Namespace System.Data.SqlServerCe
     Public Class SqlCeCommand
         Public Property Connection As SqlCeConnection
+        Public Property Transaction As SqlCeTransaction
         Public Property CommandText As String = ""
         Public ReadOnly Property Parameters As New SqlCeParameterCollection
 

@@ -24,5 +24,19 @@ Namespace System.Data.SqlServerCe
         Public Function CreateCommand() As SqlCeCommand
             Return New SqlCeCommand With {.Connection = Me}
         End Function
+
+        ' Como en SQL Server Compact, cerrar la conexión sin Commit deshace la transacción.
+        Public Function BeginTransaction() As SqlCeTransaction
+            Return New SqlCeTransaction With {.Sqlite = Sqlite.BeginTransaction()}
+        End Function
+    End Class
+
+    ' La transacción de SQLite abarca cada comando de su conexión.
+    Public Class SqlCeTransaction
+        Friend Sqlite As SqliteTransaction
+
+        Public Sub Commit()
+            Sqlite.Commit()
+        End Sub
     End Class
 End Namespace
