@@ -103,9 +103,10 @@ Public Class TransaccionesPruebas
                                                           Next
                                                           incompleto.Close()
                                                       End Sub)
+                     hilo.IsBackground = True
                      hilo.Start()
                      Clic(Formas.Transacciones, "Button4")
-                     hilo.Join()
+                     hilo.Join(10000)
                      Assert.Equal(2, Dialogos.Count)
                      Assert.StartsWith("System.IndexOutOfRangeException", Dialogos(1))
                  End Sub, semilla:=False)
