@@ -98,6 +98,7 @@ Public Class TransaccionesPruebas
                                                           For Each texto As String In {"OK|PRODUCTORES|[1]|PREDIOS|[0]|ANIMALES|[0]|", "OK|PRODUCTORES|"}
                                                               Dim contexto As HttpListenerContext = incompleto.GetContext()
                                                               Dim bytes() As Byte = Text.Encoding.ASCII.GetBytes(texto)
+                                                              contexto.Response.ContentLength64 = bytes.Length
                                                               contexto.Response.OutputStream.Write(bytes, 0, bytes.Length)
                                                               contexto.Response.Close()
                                                           Next
