@@ -42,7 +42,7 @@ Public Class Predios
             If dataset0.Tables("PREDIOS_PADRON").Rows.Count > 0 Then
                 ' The next code is the highest plus one, so 9000000005 gives "9000000006". Only
                 ' PDA = 1 rows take part, so codes from other rows never affect this sequence.
-                EditarPredio.TextBoxCodPre.Text = Val(CType(dataset0.Tables("PREDIOS_PADRON").Rows(0).Item(0), Object) + 1).ToString
+                EditarPredio.TextBoxCodPre.Text = Val(dataset0.Tables("PREDIOS_PADRON").Rows(0).Item(0) + 1).ToString
             Else
                 ' This seed is used only when no row is flagged PDA = 1.
                 EditarPredio.TextBoxCodPre.Text = "9000000001"
@@ -237,14 +237,14 @@ Public Class Predios
         EditarPredio.TextBoxProductor.Text = Me.TextBoxNomPro.Text
         ' Fields are read by column position from SELECT *, so they depend on the table's column
         ' order. Rows(0) assumes the selected code matched a row.
-        EditarPredio.TextBoxCodPre.Text = CType(dataset1.Tables(0).Rows(0).Item(1), Object).ToString
-        EditarPredio.TextBoxNombrePredio.Text = CType(dataset1.Tables(0).Rows(0).Item(5), Object).ToString
-        EditarPredio.TextBoxArea.Text = CType(dataset1.Tables(0).Rows(0).Item(6), Object).ToString
+        EditarPredio.TextBoxCodPre.Text = dataset1.Tables(0).Rows(0).Item(1).ToString
+        EditarPredio.TextBoxNombrePredio.Text = dataset1.Tables(0).Rows(0).Item(5).ToString
+        EditarPredio.TextBoxArea.Text = dataset1.Tables(0).Rows(0).Item(6).ToString
         EditarPredio.RadioButtonRural.Checked = True
         EditarPredio.CheckBoxPropietario.Checked = True
         EditarPredio.RadioButtonPredio.Checked = True
-        Dim latitud As Double = Val(CType(dataset1.Tables(0).Rows(0).Item(12), Object).ToString)
-        Dim longitud As Double = Val(CType(dataset1.Tables(0).Rows(0).Item(13), Object).ToString)
+        Dim latitud As Double = Val(dataset1.Tables(0).Rows(0).Item(12).ToString)
+        Dim longitud As Double = Val(dataset1.Tables(0).Rows(0).Item(13).ToString)
 
         ' Some rows store coordinates scaled by 1000, and only the longitude is tested. Both
         ' values are then divided, so -77123 and -12045 become -77.123 and -12.045.
@@ -253,32 +253,32 @@ Public Class Predios
             longitud = longitud / 1000
         End If
 
-        EditarPredio.TextBoxAltitud.Text = CType(dataset1.Tables(0).Rows(0).Item(14), Object).ToString
+        EditarPredio.TextBoxAltitud.Text = dataset1.Tables(0).Rows(0).Item(14).ToString
         EditarPredio.TextBoxLatitud.Text = latitud
         EditarPredio.TextBoxLongitud.Text = longitud
-        EditarPredio.TextBoxUdireccion.Text = CType(dataset1.Tables(0).Rows(0).Item(35), Object).ToString
+        EditarPredio.TextBoxUdireccion.Text = dataset1.Tables(0).Rows(0).Item(35).ToString
         EditarPredio.RadioButtonPpersonales.Checked = True
         Try
             ' The name is split at its first space into paternal and maternal surnames, so "PEREZ
             ' GOMEZ LOPEZ" gives "PEREZ" and "GOMEZ LOPEZ". If there is no space, IndexOf returns
             ' -1 and Substring throws, and the whole name is the paternal surname.
-            EditarPredio.TextBoxApaterno.Text = CType(dataset1.Tables(0).Rows(0).Item(15), Object).ToString.Trim.Substring(0, CType(dataset1.Tables(0).Rows(0).Item(15), Object).ToString.Trim.IndexOf(" "))
-            EditarPredio.TextBoxAmaterno.Text = CType(dataset1.Tables(0).Rows(0).Item(15), Object).ToString.Trim.Substring(CType(dataset1.Tables(0).Rows(0).Item(15), Object).ToString.Trim.IndexOf(" ") + 1, CType(dataset1.Tables(0).Rows(0).Item(15), Object).ToString.Trim.Length - (CType(dataset1.Tables(0).Rows(0).Item(15), Object).ToString.Trim.IndexOf(" ") + 1))
+            EditarPredio.TextBoxApaterno.Text = dataset1.Tables(0).Rows(0).Item(15).ToString.Trim.Substring(0, dataset1.Tables(0).Rows(0).Item(15).ToString.Trim.IndexOf(" "))
+            EditarPredio.TextBoxAmaterno.Text = dataset1.Tables(0).Rows(0).Item(15).ToString.Trim.Substring(dataset1.Tables(0).Rows(0).Item(15).ToString.Trim.IndexOf(" ") + 1, dataset1.Tables(0).Rows(0).Item(15).ToString.Trim.Length - (dataset1.Tables(0).Rows(0).Item(15).ToString.Trim.IndexOf(" ") + 1))
         Catch ex As Exception
-            EditarPredio.TextBoxApaterno.Text = CType(dataset1.Tables(0).Rows(0).Item(15), Object).ToString.Trim
+            EditarPredio.TextBoxApaterno.Text = dataset1.Tables(0).Rows(0).Item(15).ToString.Trim
             EditarPredio.TextBoxAmaterno.Text = ""
         End Try
 
-        EditarPredio.TextBoxNombres.Text = CType(dataset1.Tables(0).Rows(0).Item(16), Object).ToString
-        EditarPredio.TextBoxDireccion.Text = CType(dataset1.Tables(0).Rows(0).Item(19), Object).ToString
+        EditarPredio.TextBoxNombres.Text = dataset1.Tables(0).Rows(0).Item(16).ToString
+        EditarPredio.TextBoxDireccion.Text = dataset1.Tables(0).Rows(0).Item(19).ToString
         ' Only "S", after trimming, checks this box.
-        If CType(dataset1.Tables(0).Rows(0).Item(26), Object).ToString.Trim = "S" Then
+        If dataset1.Tables(0).Rows(0).Item(26).ToString.Trim = "S" Then
             EditarPredio.CheckBoxNombre.Checked = True
         Else
             EditarPredio.CheckBoxNombre.Checked = False
         End If
         ' "P" checks the owner box and replaces the default set above.
-        If CType(dataset1.Tables(0).Rows(0).Item(29), Object).ToString.Trim = "P" Then
+        If dataset1.Tables(0).Rows(0).Item(29).ToString.Trim = "P" Then
             EditarPredio.CheckBoxPropietario.Checked = True
         Else
             EditarPredio.CheckBoxPropietario.Checked = False
@@ -295,9 +295,9 @@ Public Class Predios
             comando.Parameters("@codigo").Value = EditarPredio.TextBoxCodPre.Text
             dataset1.Tables.Clear()
             adaptador.Fill(dataset1)
-            EditarPredio.TextBoxUdepartamento.Text = CType(dataset1.Tables(0).Rows(0).Item(0), Object).ToString
-            EditarPredio.TextBoxUprovincia.Text = CType(dataset1.Tables(0).Rows(0).Item(1), Object).ToString
-            EditarPredio.TextBoxUdistrito.Text = CType(dataset1.Tables(0).Rows(0).Item(2), Object).ToString
+            EditarPredio.TextBoxUdepartamento.Text = dataset1.Tables(0).Rows(0).Item(0).ToString
+            EditarPredio.TextBoxUprovincia.Text = dataset1.Tables(0).Rows(0).Item(1).ToString
+            EditarPredio.TextBoxUdistrito.Text = dataset1.Tables(0).Rows(0).Item(2).ToString
 
             ' This query reads the _PRO location columns, and the results go to the combo boxes
             ' rather than the text boxes.
@@ -308,9 +308,9 @@ Public Class Predios
 
             dataset1.Tables.Clear()
             adaptador.Fill(dataset1)
-            EditarPredio.ComboBoxDepartamento.Text = CType(dataset1.Tables(0).Rows(0).Item(0), Object).ToString
-            EditarPredio.ComboBoxProvincia.Text = CType(dataset1.Tables(0).Rows(0).Item(1), Object).ToString
-            EditarPredio.ComboBoxDistrito.Text = CType(dataset1.Tables(0).Rows(0).Item(2), Object).ToString
+            EditarPredio.ComboBoxDepartamento.Text = dataset1.Tables(0).Rows(0).Item(0).ToString
+            EditarPredio.ComboBoxProvincia.Text = dataset1.Tables(0).Rows(0).Item(1).ToString
+            EditarPredio.ComboBoxDistrito.Text = dataset1.Tables(0).Rows(0).Item(2).ToString
         Catch Ex As Exception
             MessageBox.Show(Ex.ToString)
         End Try
