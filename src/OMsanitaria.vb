@@ -43,16 +43,16 @@ Public Class OMsanitaria
         If ComboBoxEspecie.Text = "" Then
 
             ' Each message ends in CR LF so each shows on its own line in the box below.
-            Validador += "* Seleccione una Especie." + Chr(13) + Chr(10)
+            Validador += "* Seleccione una Especie." + vbCrLf
         End If
 
         If ComboBoxMS.Text = "" Then
 
-            Validador += "* Seleccione una Medida Sanitaria." + Chr(13) + Chr(10)
+            Validador += "* Seleccione una Medida Sanitaria." + vbCrLf
         End If
         If TextBoxCantidad.Text = "" Then
 
-            Validador += "* El campo Cantidad esta vacio." + Chr(13) + Chr(10)
+            Validador += "* El campo Cantidad esta vacio." + vbCrLf
         End If
 
         ' The insert runs only when no validation message was collected.

@@ -191,7 +191,7 @@ Public Class VigilanciaBase
             con1.ConnectionString = Login.PDAConeccion
             com.Connection = con1
 
-            If MessageBox.Show("Se eliminará permanentemente el registro seleccionado...  " + Chr(13) + Chr(10) + "¿DESEA CONTINUAR?", "?", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.OK Then
+            If MessageBox.Show("Se eliminará permanentemente el registro seleccionado...  " + vbCrLf + "¿DESEA CONTINUAR?", "?", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.OK Then
                 ' PDA=1 limits deletion to records created on this device. A record that came from
                 ' the server matches no row, so zero rows are affected.
                 com.CommandText = "DELETE FROM VIGILANCIA_ACTIVA WHERE CODI_FICHA_SIT=@ficha AND PDA=1"
