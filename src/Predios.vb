@@ -182,7 +182,7 @@ Public Class Predios
         OcurrenciasBase.Show()
         Me.Hide()
     End Sub
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonModulo.Click
+    Private Sub ButtonModulo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonModulo.Click
         Try
             ' The caption must match one of these strings exactly. Me.Hide runs even when no case
             ' matches, leaving no form visible.

@@ -1048,7 +1048,7 @@ Public Class Transacciones
 
     End Sub
 
-Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+Private Sub Transacciones_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim adapter As New SqlCeDataAdapter
         Dim connection As New SqlCeConnection
