@@ -7,8 +7,6 @@ Public Class VactivaNuevo
     Dim i As Integer
     Dim WithEvents tabla1 As New DataTable("tabla1")
     Dim resolucion As SizeF
-    Dim resolucion2 As SizeF
-    Dim resolucion1_1 As SizeF
 
     ''' <summary>
     ''' The form is hidden, not closed, so this instance and what was typed into it stay in memory.

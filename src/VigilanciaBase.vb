@@ -83,9 +83,7 @@ Public Class VigilanciaBase
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
 
         Try
-            Dim min, RAE As Integer
-
-            min = 0
+            Dim i As Integer
 
             Dim da As SqlCeDataAdapter = New SqlCeDataAdapter
             Dim con1 As SqlCeConnection = New SqlCeConnection
@@ -105,29 +103,29 @@ Public Class VigilanciaBase
             da.SelectCommand = com
             da.Fill(ds)
 
-            ' A combo item is picked when its text ends with the stored code. Setting RAE to Count
+            ' A combo item is picked when its text ends with the stored code. Setting i to Count
             ' ends the loop after the first match. If nothing matches, nothing is selected.
             VactivaNuevo.ComboBoxMotivo.SelectedIndex = -1
-            For RAE = 0 To VactivaNuevo.ComboBoxMotivo.Items.Count - 1
-                If VactivaNuevo.ComboBoxMotivo.Items(RAE).ToString.EndsWith(ds.Tables(0).Rows(0).Item(20)) Then
-                    VactivaNuevo.ComboBoxMotivo.SelectedIndex = RAE
-                    RAE = VactivaNuevo.ComboBoxMotivo.Items.Count
+            For i = 0 To VactivaNuevo.ComboBoxMotivo.Items.Count - 1
+                If VactivaNuevo.ComboBoxMotivo.Items(i).ToString.EndsWith(ds.Tables(0).Rows(0).Item(20)) Then
+                    VactivaNuevo.ComboBoxMotivo.SelectedIndex = i
+                    i = VactivaNuevo.ComboBoxMotivo.Items.Count
                 End If
             Next
 
             VactivaNuevo.ComboBoxCrianza.SelectedIndex = -1
-            For RAE = 0 To VactivaNuevo.ComboBoxCrianza.Items.Count - 1
-                If VactivaNuevo.ComboBoxCrianza.Items(RAE).ToString.EndsWith(ds.Tables(0).Rows(0).Item(21)) Then
-                    VactivaNuevo.ComboBoxCrianza.SelectedIndex = RAE
-                    RAE = VactivaNuevo.ComboBoxCrianza.Items.Count
+            For i = 0 To VactivaNuevo.ComboBoxCrianza.Items.Count - 1
+                If VactivaNuevo.ComboBoxCrianza.Items(i).ToString.EndsWith(ds.Tables(0).Rows(0).Item(21)) Then
+                    VactivaNuevo.ComboBoxCrianza.SelectedIndex = i
+                    i = VactivaNuevo.ComboBoxCrianza.Items.Count
                 End If
             Next
 
             VactivaNuevo.ComboBoxExplotacion.SelectedIndex = -1
-            For RAE = 0 To VactivaNuevo.ComboBoxExplotacion.Items.Count - 1
-                If VactivaNuevo.ComboBoxExplotacion.Items(RAE).ToString.EndsWith(ds.Tables(0).Rows(0).Item(18)) Then
-                    VactivaNuevo.ComboBoxExplotacion.SelectedIndex = RAE
-                    RAE = VactivaNuevo.ComboBoxExplotacion.Items.Count
+            For i = 0 To VactivaNuevo.ComboBoxExplotacion.Items.Count - 1
+                If VactivaNuevo.ComboBoxExplotacion.Items(i).ToString.EndsWith(ds.Tables(0).Rows(0).Item(18)) Then
+                    VactivaNuevo.ComboBoxExplotacion.SelectedIndex = i
+                    i = VactivaNuevo.ComboBoxExplotacion.Items.Count
                 End If
             Next
             VactivaNuevo.TabControl1.SelectedIndex = 0
