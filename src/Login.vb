@@ -68,7 +68,6 @@ Public Class Login
         End Try
 
         'Carga de sedes del INEI en el combobox
-        Dim PDAConeccion As String = Me.PDAConeccion
         connection.ConnectionString = PDAConeccion
         command.Connection = connection
         adapter.SelectCommand = command

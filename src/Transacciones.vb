@@ -25,8 +25,7 @@ Public Class Transacciones
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         url = System.Configuration.ConfigurationManager.AppSettings("ServidorPDA")
 
-        Dim PDAConeccion As String = Login.PDAConeccion
-        connection.ConnectionString = PDAConeccion
+        connection.ConnectionString = Login.PDAConeccion
         command.Connection = connection
         adapter.SelectCommand = command
 
@@ -308,15 +307,13 @@ Public Class Transacciones
                     requ = CType(WebRequest.Create(path), HttpWebRequest)
                     requ.Timeout = 50000000
                     Dim myWriter As StreamWriter
-                    Dim parameters As String
                     requ.Method = "POST"
                     requ.Accept = "image/gif, image/x-xbitmap, image/jpeg, image/pjpeg, application/x-shockwave-flash, application/vnd.ms-excel, application/vnd.ms-powerpoint, application/msword, */*"
                     requ.ContentType = "application/x-www-form-urlencoded"
                     requ.UserAgent = "Mozilla/4.0 (compatible; MSIE 7.0; Windows NT 5.1; .NET CLR 2.0.50727)"
                     requ.ContentLength = ini.Length
-                    parameters = ini
                     myWriter = New StreamWriter(requ.GetRequestStream(), System.Text.Encoding.Default)
-                    myWriter.Write(parameters)
+                    myWriter.Write(ini)
                     myWriter.Close()
                     respq = CType(requ.GetResponse(), HttpWebResponse)
                     Dim reader As StreamReader = New StreamReader(respq.GetResponseStream(), System.Text.Encoding.Default)
@@ -350,15 +347,13 @@ Public Class Transacciones
                     requ = CType(WebRequest.Create(path), HttpWebRequest)
                     requ.Timeout = 50000000
                     Dim myWriter As StreamWriter
-                    Dim parameters As String
                     requ.Method = "POST"
                     requ.Accept = "image/gif, image/x-xbitmap, image/jpeg, image/pjpeg, application/x-shockwave-flash, application/vnd.ms-excel, application/vnd.ms-powerpoint, application/msword, */*"
                     requ.ContentType = "application/x-www-form-urlencoded"
                     requ.UserAgent = "Mozilla/4.0 (compatible; MSIE 7.0; Windows NT 5.1; .NET CLR 2.0.50727)"
                     requ.ContentLength = ini.Length
-                    parameters = ini
                     myWriter = New StreamWriter(requ.GetRequestStream(), System.Text.Encoding.Default)
-                    myWriter.Write(parameters)
+                    myWriter.Write(ini)
                     myWriter.Close()
                     respq = CType(requ.GetResponse(), HttpWebResponse)
                     Dim reader As StreamReader = New StreamReader(respq.GetResponseStream(), System.Text.Encoding.Default)
@@ -465,8 +460,7 @@ Public Class Transacciones
 
     End Sub
     Public Sub insertarSede(ByVal resv As String)
-        Dim PDAConeccion As String = Login.PDAConeccion
-        connection.ConnectionString = PDAConeccion
+        connection.ConnectionString = Login.PDAConeccion
 
         Dim nfila As Integer = 0
         Dim fila As Integer = 0
@@ -524,8 +518,7 @@ Public Class Transacciones
     End Sub
 
     Public Sub insertarID(ByVal resv As String)
-        Dim PDAConeccion As String = Login.PDAConeccion
-        connection.ConnectionString = PDAConeccion
+        connection.ConnectionString = Login.PDAConeccion
 
         Dim nfila As Integer = 0
         Dim fila As Integer = 0
@@ -564,8 +557,7 @@ Public Class Transacciones
     End Sub
 
     Public Sub insertarPro(ByVal resv As String)
-        Dim PDAConeccion As String = Login.PDAConeccion
-        connection.ConnectionString = PDAConeccion
+        connection.ConnectionString = Login.PDAConeccion
 
         Dim nfila As Integer = 0
         Dim fila As Integer = 0
@@ -693,8 +685,7 @@ Public Class Transacciones
     End Sub
 
     Public Sub insertarPre(ByVal resv As String)
-        Dim PDAConeccion As String = Login.PDAConeccion
-        connection.ConnectionString = PDAConeccion
+        connection.ConnectionString = Login.PDAConeccion
 
         Dim nfila As Integer = 0
         Dim fila As Integer = 0
@@ -871,8 +862,7 @@ Public Class Transacciones
     End Sub
 
     Public Sub insertarTraza(ByVal resv As String)
-        Dim PDAConeccion As String = Login.PDAConeccion
-        connection.ConnectionString = PDAConeccion
+        connection.ConnectionString = Login.PDAConeccion
 
         Dim nfila As Integer = 0
         Dim fila As Integer = 0
@@ -1666,8 +1656,7 @@ Private Sub Transacciones_Load(ByVal sender As System.Object, ByVal e As System.
         url = System.Configuration.ConfigurationManager.AppSettings("ServidorPDA")
 
         'conectar a sd
-        Dim PDAConeccion As String = Login.PDAConeccion
-        connection.ConnectionString = PDAConeccion
+        connection.ConnectionString = Login.PDAConeccion
 
         'declarando
         Dim cantReg As Integer
@@ -1850,8 +1839,7 @@ Private Sub Transacciones_Load(ByVal sender As System.Object, ByVal e As System.
 
 
         Try
-            Dim PDAConeccion As String = Login.PDAConeccion
-            connection.ConnectionString = PDAConeccion
+            connection.ConnectionString = Login.PDAConeccion
             command.Connection = connection
             adapter.SelectCommand = command
             Dim thora As DateTime = DateTime.Now
@@ -2045,10 +2033,9 @@ Private Sub Transacciones_Load(ByVal sender As System.Object, ByVal e As System.
         End Try
 
         Dim nomArchivo As String = "SD-MMC card\S_Animal\bk\log_" & DateTime.Now.ToString("dd_MM_yy") & "_" & (Convert.ToInt32(DateTime.Now.TimeOfDay.TotalSeconds)).ToString & ".txt"
-        Dim CadenaEnviar As String = respuesta
         Dim streamP As New StreamWriter(nomArchivo)
 
-        streamP.WriteLine(CadenaEnviar)
+        streamP.WriteLine(respuesta)
         streamP.Close()
 
     End Sub

@@ -615,9 +615,8 @@ Public Class VactivaNuevo
         ' The grid rows are replaced, not appended to.
         tabla1.Rows.Clear()
 
-        Dim filasDs As Integer = dtset.Tables(0).Rows.Count - 1
         Dim i As Integer
-        For i = 0 To filasDs
+        For i = 0 To dtset.Tables(0).Rows.Count - 1
             ' Dataset columns 1 and 2 are taken as codes and 5 and 6 as names. These are the
             ' positions those fields take in the VIGILANCIA_ACTIVA_PRUEBAS insert list.
             tabla1.Rows.Add(New Object() {(i + 1).ToString(), dtset.Tables(0).Rows(i).Item(5), dtset.Tables(0).Rows(i).Item(6), dtset.Tables(0).Rows(i).Item(1), dtset.Tables(0).Rows(i).Item(2)})
