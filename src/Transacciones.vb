@@ -33,7 +33,7 @@ Public Class Transacciones
         Dim fact As String = hoy.ToString("dd/MM/yy")
 
 
-        Dim versicaracteristicasPDA As String = ""
+        Dim sede As String = ""
         respuesta = ""
         Dim valor As Boolean = True
         Dim ini As String = ""
@@ -44,10 +44,10 @@ Public Class Transacciones
 
         Try
             idFaena = Login.ComboBoxSede.Text.Substring(0, 3)
-            versicaracteristicasPDA = Login.ComboBoxSede.Text.Substring(0, 3)
+            sede = Login.ComboBoxSede.Text.Substring(0, 3)
         Catch ex As Exception
             idFaena = "000"
-            versicaracteristicasPDA = "000"
+            sede = "000"
             MessageBox.Show(ex.ToString)
         End Try
 
@@ -198,7 +198,7 @@ Public Class Transacciones
                 httpReq.ContentType = "application/x-www-form-urlencoded"
                 httpReq.UserAgent = "Mozilla/4.0 (compatible; MSIE 7.0; Windows NT 5.1; .NET CLR 2.0.50727)"
 
-                PARAMET = "ini=" & ini & "&sede=" & versicaracteristicasPDA & "&id=" & UltiFaena1.Trim & "&fe=" & UltiFecha.Trim
+                PARAMET = "ini=" & ini & "&sede=" & sede & "&id=" & UltiFaena1.Trim & "&fe=" & UltiFecha.Trim
                 httpReq.ContentLength = PARAMET.Length
 
                 Dim myWriter As New StreamWriter(httpReq.GetRequestStream(), System.Text.Encoding.ASCII)
@@ -1176,7 +1176,7 @@ Private Sub Transacciones_Load(ByVal sender As System.Object, ByVal e As System.
         Dim fact As String = hoy.ToString("dd/MM/yy")
 
 
-        Dim versicaracteristicasPDA As String = ""
+        Dim sede As String = ""
         respuesta = ""
         Dim valor As Boolean = True
         Dim ini As String = ""
@@ -1368,11 +1368,11 @@ Private Sub Transacciones_Load(ByVal sender As System.Object, ByVal e As System.
             linea2 = myStreamReader2.ReadLine()
 
             If linea2 <> "" Then
-                versicaracteristicasPDA = linea2.Substring(1, 3)
+                sede = linea2.Substring(1, 3)
             End If
 
-            If versicaracteristicasPDA.Length() <> 3 Then
-                versicaracteristicasPDA = "000"
+            If sede.Length() <> 3 Then
+                sede = "000"
             End If
 
             prod1 = prod1.Replace("<S", "")
@@ -1402,7 +1402,7 @@ Private Sub Transacciones_Load(ByVal sender As System.Object, ByVal e As System.
                 requ.ContentType = "application/x-www-form-urlencoded"
                 requ.UserAgent = "Mozilla/4.0 (compatible; MSIE 7.0; Windows NT 5.1; .NET CLR 2.0.50727)"
                 requ.ContentLength = ini.Length + 60
-                parameters = "ini=" & ini & "&lugar=" & idFaena & "&sede=" & versicaracteristicasPDA & "&id=" & inei.Trim
+                parameters = "ini=" & ini & "&lugar=" & idFaena & "&sede=" & sede & "&id=" & inei.Trim
                 myWriter = New StreamWriter(requ.GetRequestStream(), System.Text.Encoding.ASCII)
                 myWriter.Write(parameters)
                 myWriter.Close()
@@ -1436,7 +1436,7 @@ Private Sub Transacciones_Load(ByVal sender As System.Object, ByVal e As System.
         Dim fact As String = hoy.ToString("dd/MM/yy")
 
 
-        Dim versicaracteristicasPDA As String = ""
+        Dim sede As String = ""
         respuesta = ""
         Dim valor As Boolean = True
         Dim ini As String = ""
