@@ -1842,9 +1842,6 @@ Private Sub Transacciones_Load(ByVal sender As System.Object, ByVal e As System.
             connection.ConnectionString = Login.PDAConeccion
             command.Connection = connection
             adapter.SelectCommand = command
-            Dim thora As DateTime = DateTime.Now
-            Dim identif As Long = thora.Ticks
-            Dim braid As String = identif.ToString
             Dim sqlP As New StringBuilder("")
             Dim archivo As New StringBuilder("")
             Dim archivoNom As String
