@@ -56,6 +56,7 @@ Public Class Predios
             EditarPredio.RadioButtonRural.Checked = True
             EditarPredio.CheckBoxPropietario.Checked = True
             EditarPredio.RadioButtonPredio.Checked = True
+            EditarPredio.CheckBoxNombre.Checked = False
             EditarPredio.TextBoxAltitud.Text = ""
             EditarPredio.TextBoxLatitud.Text = ""
             EditarPredio.TextBoxLongitud.Text = ""

@@ -36,15 +36,17 @@ Public Class Trazabilidad
         End If
 
         Try
+            ' The farm code is the first 10 characters of the farm box, as in VactivaNuevo. It and the
+            ' sede code are taken before a new row is added, so a box without them adds none.
+            Dim predio As String = TextBoxPredio.Text.Substring(0, 10), sede As String = Login.ComboBoxSede.Text.Substring(0, 3)
             ' A new animal starts as a row with its code and the text columns no field fills.
             If Me.Text = "Nuevo Registro." Then
                 Ejecutar("INSERT INTO ANIMALES_PADRON (CODI_ANIM_ANI, COD_PADRE_ANI, COD_MADRE_ANI, EDAD_SEMANA, CODI_PLCA_AVE) values(@p0, @p1, @p1, @p1, @p1)", TextBoxTraza.Text, "")
             End If
-            ' The farm code is the first 10 characters of the farm box, as in VactivaNuevo.
             Ejecutar("UPDATE ANIMALES_PADRON SET CODIGO_TECNICO=@p1, CODI_PROD_PRO=@p2, CODI_PRED_PRE=@p3, CODIGO_PREDIO=@p3, CODI_SEDE_SED=@p4, " & _
                 "TIPO_IDEN_ANI=@p5, CARA_ANIM_ANI=@p6, ESPE_ANIM_ANI=@p7, RAZA_ANIM_RAZ=@p8, CATE_ANIM_CAT=@p9, MOTIVO_INGRESO=@p10, " & _
                 "FECH_NACI_ANI=@p11, FECH_CREA=@p12, EDAD_ANO=@p13, EDAD_MES=@p14, EDAD_DIA=@p15, FOTO_ANIMAL=@p16, PDA=@p17 WHERE CODI_ANIM_ANI=@p0", _
-                TextBoxTraza.Text, TextBoxRoia.Text, TextBoxCodigo.Text, TextBoxPredio.Text.Substring(0, 10), Login.ComboBoxSede.Text.Substring(0, 3), _
+                TextBoxTraza.Text, TextBoxRoia.Text, TextBoxCodigo.Text, predio, sede, _
                 CodigoInicial(ComboBoxTipo.Text), TextBoxCracteristica.Text, Codigo(ComboBoxEspecie.Text), Codigo(ComboBoxRaza.Text), _
                 Codigo(ComboBoxCategoria.Text), ComboBoxFecha.Text, DateTimePicker1.Value, DateTimePickerFid.Value, _
                 TextBoxEano.Text, TextBoxEmes.Text, TextBoxEdia.Text, ButtonVer.Text, 1)

@@ -336,7 +336,7 @@ Partial Class VactivaNuevo
         Me.ComboBoxCrianza.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxCrianza.Font = New System.Drawing.Font("Tahoma", 8.0!, System.Drawing.FontStyle.Regular)
         Me.ComboBoxCrianza.Items.Add("Intensiva                                                           01")
-        Me.ComboBoxCrianza.Items.Add("Mixta                                                                 02 ")
+        Me.ComboBoxCrianza.Items.Add("Mixta                                                                 02")
         Me.ComboBoxCrianza.Items.Add("Extensiva                                                         03")
         Me.ComboBoxCrianza.Items.Add("Transhumancia                                                 04")
         Me.ComboBoxCrianza.Location = New System.Drawing.Point(66, 105)

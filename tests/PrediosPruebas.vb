@@ -68,6 +68,8 @@ Public Class PrediosPruebas
     Public Sub Nuevo_agrega_un_predio_del_PDA_con_el_siguiente_codigo()
         Ejecutar(Sub()
                      AbrirPredios("Trazabilidad")
+                     Clic(Formas.Predios, "Button2")
+                     Formas.EditarPredio.MenuItem2.PerformClick()
                      Clic(Formas.Predios, "Button1")
                      Dim editar As SAnimal.EditarPredio = Formas.EditarPredio
                      Assert.True(editar.Visible)
@@ -76,6 +78,7 @@ Public Class PrediosPruebas
                      Assert.Equal("0280000001", editar.TextBoxCodigo.Text)
                      Assert.Equal("", editar.TextBoxNombrePredio.Text)
                      Assert.True(editar.CheckBoxPropietario.Checked)
+                     Assert.False(editar.CheckBoxNombre.Checked)
                      Assert.Equal(-1, editar.ComboBoxDepartamento.SelectedIndex)
                      editar.MenuItem2.PerformClick()
                      Assert.True(Formas.Predios.Visible)

@@ -23,9 +23,27 @@ Public Class TrazaPruebas
     <Fact>
     Public Sub Nuevo_agrega_un_animal_del_PDA_con_el_siguiente_codigo()
         Ejecutar(Sub()
-                     AbrirTraza()
+                     Entrar("Trazabilidad")
+                     Formas.Productores.DataGrid1.CurrentRowIndex = 1
+                     Clic(Formas.Productores, "Button1")
+                     Clic(Formas.Predios, "ButtonModulo")
                      Clic(Formas.Traza, "Button1")
                      Dim animal As SAnimal.Trazabilidad = Formas.Trazabilidad
+                     animal.TextBoxRoia.Text = "PE000299"
+                     animal.ComboBoxTipo.SelectedIndex = 0
+                     animal.ComboBoxEspecie.SelectedIndex = 2
+                     animal.MenuItem1.PerformClick()
+                     Assert.Single(Dialogos)
+                     Assert.Equal(1, Consulta("SELECT * FROM ANIMALES_PADRON").Rows.Count)
+                     Dialogos.Clear()
+                     animal.MenuItem2.PerformClick()
+                     Formas.Traza.MenuItem2.PerformClick()
+                     Formas.Predios.MenuItem2.PerformClick()
+                     Formas.Productores.DataGrid1.CurrentRowIndex = 0
+                     Clic(Formas.Productores, "Button1")
+                     Clic(Formas.Predios, "ButtonModulo")
+
+                     Clic(Formas.Traza, "Button1")
                      Assert.True(animal.Visible)
                      Assert.Equal({"Nuevo Registro.", "9000000001", "0280000001", "0280000101-FUNDO SAN JOSE", "NACIDO"},
                                   {animal.Text, animal.TextBoxTraza.Text, animal.TextBoxCodigo.Text, animal.TextBoxPredio.Text, animal.ComboBoxFecha.Text})

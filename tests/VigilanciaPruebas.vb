@@ -18,7 +18,7 @@ Public Class VigilanciaPruebas
         ficha.ComboBoxPrueba.SelectedIndex = 0
         Clic(ficha, "Button1")
         ficha.ComboBoxMotivo.SelectedIndex = 0
-        ficha.ComboBoxCrianza.SelectedIndex = 0
+        ficha.ComboBoxCrianza.SelectedIndex = 1
         ficha.ComboBoxExplotacion.SelectedIndex = 8
         Clic(ficha, "CheckBoxTecnificado")
         Clic(ficha, "CheckBoxAT")
@@ -65,7 +65,7 @@ Public Class VigilanciaPruebas
                      Assert.True(Formas.VigilanciaBase.Visible)
                      Assert.Equal(2, Filas(Formas.VigilanciaBase.DataGrid1).Rows.Count)
                      Dim fila As DataRow = Consulta("SELECT * FROM VIGILANCIA_ACTIVA WHERE CODI_FICHA_SIT='9000000001'").Rows.Cast(Of DataRow).Single
-                     Assert.Equal({"028", "0280000001", "0280000101", "S", "1", "", "3", "01", "08", "12", "SIN NOVEDAD", "1"},
+                     Assert.Equal({"028", "0280000001", "0280000101", "S", "1", "", "3", "02", "08", "12", "SIN NOVEDAD", "1"},
                                   {fila("CODI_SEDE_SED"), fila("CODI_PROD_PRO"), fila("CODI_PRED_PRE"), fila("FLAG_TECN_SIT"), fila("ASES_TECN_SIT"), fila("INST_TECN_SIT"),
                                    fila("TIPO_VIGI_ACT"), fila("TIPO_CRIA_CRI"), fila("TIPO_EXPL_ANI"), fila("POBL_BOVI_SIT").ToString, fila("OBSE_VIGI_ACT"), fila("PDA").ToString})
                      Dim prueba As DataRow = Consulta("SELECT * FROM VIGILANCIA_ACTIVA_PRUEBAS WHERE CODI_FICHA_SIT='9000000001'").Rows.Cast(Of DataRow).Single
@@ -129,7 +129,7 @@ Public Class VigilanciaPruebas
                      Formas.VigilanciaBase.DataGrid1.CurrentRowIndex = 1
                      Clic(Formas.VigilanciaBase, "Button2")
                      Assert.True(ficha.Visible)
-                     Assert.Equal({"9000000001", "3", "01", "08", "12", "SIN NOVEDAD"},
+                     Assert.Equal({"9000000001", "3", "02", "08", "12", "SIN NOVEDAD"},
                                   {ficha.TextBoxVigilancia.Text, Codigo(ficha.ComboBoxMotivo.Text), ficha.ComboBoxCrianza.Text.Substring(ficha.ComboBoxCrianza.Text.Length - 2),
                                    Codigo(ficha.ComboBoxExplotacion.Text), ficha.TextBoxVOB.Text, ficha.TextBoxInfCom.Text})
                      Assert.True(ficha.CheckBoxTecnificado.Checked)
